@@ -79,6 +79,11 @@ Module Modul_variables
     Public Const ERROR_COMPORT_ALREADY_OPEN As Integer = 1
     Public Const ERROR_COMPORT_NOT_EXIST As Integer = 2
 
+    ' estado del receptor (cEquipo.Estado): -1 sin datos
+    Public Enum EQUI_ESTADOS
+        EQUI_APAGADO = -1
+    End Enum
+
     ''' <summary>
     ''' leeretiqueta reads oProyecto, so it must exist before any call to mensaje.
     ''' </summary>

@@ -690,6 +690,23 @@ Public Class cProyecto
             Call mensaje(Err_p_Hyst, Titulo1Aviso, Titulo1Error, resultadoBuscar)
         End If
 
+        Call CargarGeodesia()
+
+    End Sub
+
+    'carga la geodesia elegida (pais, proyeccion, datum, geoide) para los siguientes calculos
+    Sub CargarGeodesia()
+
+        Dim iii As Integer
+        Dim iFinPaises As Integer
+        Dim fich_elipsoides As String
+        Dim Pais1 As String
+        Dim Proyeccion1 As String
+        Dim Datum1 As String
+        Dim Datum2 As String
+        Dim Valor As Double
+        Dim hemi1 As String
+
         'fichero elipsoides
         fich_elipsoides = ""
         ' The country list is rebuilt before geo_Pais is used as an index into it. geo_Pais is a

@@ -95,20 +95,20 @@ Namespace Global.Microsoft.Office.Interop.Excel
         '''
         <LCIDConversionAttribute(15), DispId(1923)> _
         Function Open(<InAttribute(), MarshalAs(UnmanagedType.BStr)> ByVal Filename As String, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal UpdateLinks As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal [ReadOnly] As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal Format As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal Password As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal WriteResPassword As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal IgnoreReadOnlyRecommended As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal Origin As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal Delimiter As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal Editable As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal Notify As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal Converter As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal AddToMru As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal Local As Object, _
-        <OptionalAttribute(), InAttribute(), MarshalAs(UnmanagedType.Struct)> ByVal CorruptLoad As Object) As <MarshalAs(UnmanagedType.Interface)> Workbook
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal UpdateLinks As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal [ReadOnly] As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal Format As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal Password As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal WriteResPassword As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal IgnoreReadOnlyRecommended As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal Origin As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal Delimiter As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal Editable As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal Notify As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal Converter As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal AddToMru As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal Local As Object = Nothing, _
+        <InAttribute(), MarshalAs(UnmanagedType.Struct)> Optional ByVal CorruptLoad As Object = Nothing) As <MarshalAs(UnmanagedType.Interface)> Workbook
     End Interface
 
     ''' <summary>
