@@ -276,9 +276,9 @@ Module Modul_rutinas
         '----dada un grupo y una etiqueta te devuelve la frase correspondiente para el idioma actual---------
         carpetaPrograma = Application.StartupPath
         If Trim(oProyecto.Fichidioma) <> "" Then
-            nomidiomaTotal = carpetaPrograma + "\idiomas\" + oProyecto.Fichidioma
+            nomidiomaTotal = carpetaPrograma + "\Idiomas\" + oProyecto.Fichidioma
         Else
-            nomidiomaTotal = carpetaPrograma + "\idiomas\ES.ini"
+            nomidiomaTotal = carpetaPrograma + "\Idiomas\ES.ini"
         End If
         fraseleida = oIni.IniGet(nomidiomaTotal, grupo, etiqueta, "")
         leeretiqueta = fraseleida
