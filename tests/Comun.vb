@@ -1,0 +1,83 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Arranque común: el programa se abre una sola vez como lo hace My.Application (la instancia por
+''' defecto de Form1) y las pruebas trabajan sobre él. CaseCFG.ini se repone tras cada prueba que
+''' lo cambia.
+''' </summary>
+Module Programa
+
+    Private iniOriginal As String
+    Private ventana As Form1
+
+    Public ReadOnly Property Carpeta As String
+        Get
+            Return Application.StartupPath
+        End Get
+    End Property
+
+    ' Form1 tal como la crea My.Application.OnCreateMainForm, ya cargada
+    Public Function Principal() As Form1
+        If ventana Is Nothing Then
+            iniOriginal = File.ReadAllText(Path.Combine(Carpeta, "CaseCFG.ini"))
+            ventana = Colocación_Bloques_1.My.MyProject.Forms.Form1
+            ventana.Show()
+            Application.DoEvents()
+        End If
+        Return ventana
+    End Function
+
+    Public Sub ReponerIni()
+        File.WriteAllText(Path.Combine(Carpeta, "CaseCFG.ini"), iniOriginal)
+        oProyecto.LeerConfiguracion(oProyecto.archivoini)
+    End Sub
+
+    ' llama a un miembro privado del formulario (sus manejadores de eventos)
+    Public Function Llamar(objeto As Object, nombre As String, ParamArray args() As Object) As Object
+        Return objeto.GetType().GetMethod(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(objeto, args)
+    End Function
+
+    Public Function Campo(objeto As Object, nombre As String) As Object
+        Return objeto.GetType().GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(objeto)
+    End Function
+
+    ' contesta el próximo diálogo modal que se abra: accion recibe el formulario abierto
+    Public Sub AlAbrirse(accion As Action(Of Form))
+        Dim reloj As New Timer With {.Interval = 50}
+        Dim previos As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        AddHandler reloj.Tick, Sub()
+                                  For Each f As Form In Application.OpenForms
+                                      If Not previos.Contains(f) AndAlso f.Visible Then
+                                          reloj.Stop()
+                                          reloj.Dispose()
+                                          accion(f)
+                                          Exit Sub
+                                      End If
+                                  Next
+                              End Sub
+        reloj.Start()
+    End Sub
+
+    ' pulsa el botón del diálogo cuyo texto es texto
+    Public Sub Pulsar(f As Form, texto As String)
+        For Each c As Control In Todos(f)
+            If TypeOf c Is Button AndAlso c.Text = texto Then
+                CType(c, Button).PerformClick()
+                Exit Sub
+            End If
+        Next
+        f.Close()
+    End Sub
+
+    Public Function Todos(c As Control) As IEnumerable(Of Control)
+        Dim lista As New List(Of Control)
+        For Each h As Control In c.Controls
+            lista.Add(h)
+            lista.AddRange(Todos(h))
+        Next
+        Return lista
+    End Function
+
+End Module
