@@ -28,7 +28,8 @@ Public Class CIniArray
         Else
             Dim i As Integer = BuscarClave(lineas.ToArray, ini, fin, clave)
             If i >= 0 Then
-                lineas(i) = nueva
+                ' la clave conserva su nombre escrito
+                lineas(i) = Trim(Left(lineas(i), InStr(lineas(i), "=") - 1)) & "=" & Trim(valor)
             Else
                 ' tras la ultima linea no vacia de la seccion
                 Dim pos As Integer = fin
