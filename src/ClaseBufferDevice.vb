@@ -729,7 +729,7 @@ Public Class ClaseBufferDevice
                     ' Reported as GP so the caller only has to test one name per message type.
                     sCadenaNMEA = "$GPGGA"
 
-                Case "$GPVTG"
+                Case "$GPVTG", "$GNVTG"
                     'Guardamos la trama antes de cualquier parseo (trama en RAW)
                     RAW_VTG = Cadena
                     'Guardamos la trama parseada (DATOS PARSEADOS)

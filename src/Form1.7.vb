@@ -242,7 +242,7 @@ Partial Public Class Form1
                 oEquipo.nombreSensor = "GPS1"
                 oEquipo.tipoSensor = "GPS"
                 oEquipo.IP = oProyecto.GPS1_IP
-                oEquipo.Puerto = CInt(oProyecto.GPS1_PuertoTCP)
+                oEquipo.Puerto = oProyecto.GPS1_PuertoTCP
                 oEquipo.ComPort = oProyecto.GPS1_PuertoSerie
                 oEquipo.Baudrate = oProyecto.GPS1_Baudios
                 oEquipo.TipoComunicacion = oProyecto.GPS1_tipoConexion
@@ -253,7 +253,7 @@ Partial Public Class Form1
                 oEquipo2.nombreSensor = "GPS2"
                 oEquipo2.tipoSensor = "GPS"
                 oEquipo2.IP = oProyecto.GPS2_IP
-                oEquipo2.Puerto = CInt(oProyecto.GPS2_PuertoTCP)
+                oEquipo2.Puerto = oProyecto.GPS2_PuertoTCP
                 oEquipo2.ComPort = oProyecto.GPS2_PuertoSerie
                 oEquipo2.Baudrate = oProyecto.GPS2_Baudios
                 oEquipo2.TipoComunicacion = oProyecto.GPS2_tipoConexion
@@ -264,7 +264,7 @@ Partial Public Class Form1
                 oEquipo3.nombreSensor = "GPS3"
                 oEquipo3.tipoSensor = "GPS"
                 oEquipo3.IP = oProyecto.GPS3_IP
-                oEquipo3.Puerto = CInt(oProyecto.GPS3_PuertoTCP)
+                oEquipo3.Puerto = oProyecto.GPS3_PuertoTCP
                 oEquipo3.ComPort = oProyecto.GPS3_PuertoSerie
                 oEquipo3.Baudrate = oProyecto.GPS3_Baudios
                 oEquipo3.TipoComunicacion = oProyecto.GPS3_tipoConexion
@@ -342,7 +342,7 @@ Partial Public Class Form1
                     oEquipo2.tipoSensor = "GPS"
                     oEquipo2.IP = oProyecto.GPS2_IP
                     oEquipo2.Puerto = CInt(oProyecto.GPS2_PuertoTCP)
-                    oEquipo2.ComPort = Trim("COM" + oProyecto.GPS2_PuertoSerie)
+                    oEquipo2.ComPort = oProyecto.GPS2_PuertoSerie
                     oEquipo2.Baudrate = oProyecto.GPS2_Baudios
                     oEquipo2.TipoComunicacion = oProyecto.GPS2_tipoConexion
                     Application.DoEvents()
@@ -368,7 +368,7 @@ Partial Public Class Form1
                     oEquipo3.tipoSensor = "GPS"
                     oEquipo3.IP = oProyecto.GPS3_IP
                     oEquipo3.Puerto = CInt(oProyecto.GPS3_PuertoTCP)
-                    oEquipo3.ComPort = Trim("COM" + oProyecto.GPS3_PuertoSerie)
+                    oEquipo3.ComPort = oProyecto.GPS3_PuertoSerie
                     oEquipo3.Baudrate = oProyecto.GPS3_Baudios
                     oEquipo3.TipoComunicacion = oProyecto.GPS3_tipoConexion
                     Application.DoEvents()

@@ -386,8 +386,8 @@ Public Class cEquipo
                     Return False
                 End If
             Else
-                puertoSerie.PortName = "COM5"
-                puertoSerie.BaudRate = "115200"
+                puertoSerie.PortName = m_ComPort
+                puertoSerie.BaudRate = m_Baudrate
                 EstadoConnexion = "Conectando..."
                 If puertoSerie.OpenPort = True Then
                     EstadoConnexion = "Conectado"

@@ -39,8 +39,12 @@ Module Programa
         Return objeto.GetType().GetMethod(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(objeto, args)
     End Function
 
+    ' campo o propiedad privada (los WithEvents son propiedades)
     Public Function Campo(objeto As Object, nombre As String) As Object
-        Return objeto.GetType().GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(objeto)
+        Const todos As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+        Dim c As FieldInfo = objeto.GetType().GetField(nombre, todos)
+        If c IsNot Nothing Then Return c.GetValue(objeto)
+        Return objeto.GetType().GetProperty(nombre, todos).GetValue(objeto)
     End Function
 
     ' contesta el próximo diálogo modal que se abra: accion recibe el formulario abierto

@@ -1,0 +1,54 @@
+Public Class SimulacionTests
+
+    <Fact>
+    Sub Importar_lee_registros_y_frases_por_receptor()
+        Principal()
+        Dim log As String = Path.Combine(Path.GetTempPath(), "sim_" & Guid.NewGuid.ToString & ".log")
+        EscribirLog(log, 3)
+        Dim s As New cSimula
+        s.Importar(log)
+        Assert.Equal(3, s.Lista.Count)
+        Dim r As cElemSimulacion = s.Lista(2)
+        Assert.Equal("12:00:01", r.Time_PC)
+        Assert.Equal(Antenas(1)(2), r.GPS3_NMEA)
+        Assert.StartsWith("$GPVTG", r.VTG1_NMEA)
+        Assert.StartsWith("$GPGST", r.GST2_NMEA)
+        Assert.StartsWith("$GPHDT", r.HDT1_NMEA)
+        Assert.True(r.GST1_NMEA = "")
+        File.Delete(log)
+    End Sub
+
+    <Fact>
+    Sub La_reproduccion_mueve_los_receptores_y_el_cajon()
+        Dim f As Form1 = Principal()
+        Dim log As String = Path.Combine(Path.GetTempPath(), "sim_" & Guid.NewGuid.ToString & ".log")
+        EscribirLog(log, 3)
+        oProyecto.Simulacion_Activada = True
+        oSimula = New cSimula
+        oSimula.Importar(log)
+        SimulacionContador = 1
+        Try
+            f.Toolconectar.PerformClick()
+            Assert.True(f.Timer1.Enabled)
+            Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
+            Dim eq1 As cEquipo = Campo(f, "oEquipo"), eq2 As cEquipo = Campo(f, "oEquipo2")
+            Assert.Equal(4, eq1.Estado)
+            Assert.Equal("RTK Fijo  ", f.tlp3_valEstado.Text)
+            Assert.True(oCajon.Valido)
+            ' las antenas 1 y 2 están a 18 m en la misma meridiana
+            Assert.Equal(18, Math.Sqrt((eq2.UTM_Este - eq1.UTM_Este) ^ 2 + (eq2.UTM_Norte - eq1.UTM_Norte) ^ 2), 1)
+            Assert.InRange(eq1.UTM_Este, 441500, 441700)
+            Dim norte1 As Double = oCajon.ListaPuntos(9).Y_utm
+            Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
+            ' el registro siguiente está un metro más al norte
+            Assert.Equal(1, oCajon.ListaPuntos(9).Y_utm - norte1, 1)
+        Finally
+            f.Toolconectar.PerformClick()
+            oProyecto.Simulacion_Activada = False
+            File.Delete(log)
+        End Try
+        Assert.False(f.Timer1.Enabled)
+        Assert.Equal("--  ", f.tlp3_valEstado.Text)
+    End Sub
+
+End Class
