@@ -75,6 +75,12 @@ Module Programa
         f.Close()
     End Sub
 
+    ' contesta un diálogo de fichero (Mono): escribe la ruta y pulsa Save u Open
+    Public Sub ElegirFichero(d As Form, ruta As String)
+        Todos(d).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
+        CType(Todos(d).First(Function(c) TypeOf c Is Button AndAlso (c.Text = "Save" Or c.Text = "Open")), Button).PerformClick()
+    End Sub
+
     Public Function Todos(c As Control) As IEnumerable(Of Control)
         Dim lista As New List(Of Control)
         For Each h As Control In c.Controls

@@ -52,3 +52,42 @@ Public Class SimulacionTests
     End Sub
 
 End Class
+
+Public Class GrabacionTests
+
+    <Fact>
+    Sub Un_log_grabado_durante_la_reproduccion_se_reproduce_igual()
+        Dim f As Form1 = Principal()
+        Dim log As String = Path.Combine(Path.GetTempPath(), "sim_" & Guid.NewGuid.ToString & ".log")
+        Dim grabado As String = Path.Combine(Path.GetTempPath(), "grab_" & Guid.NewGuid.ToString & ".log")
+        EscribirLog(log, 2)
+        oProyecto.Simulacion_Activada = True
+        oSimula = New cSimula
+        oSimula.Importar(log)
+        SimulacionContador = 1
+        Try
+            f.Toolconectar.PerformClick()
+            AlAbrirse(Sub(d) ElegirFichero(d, grabado))
+            f.ToolStripGuardarFicheroLOG.PerformClick()
+            Assert.True(oProyecto.grabar)
+            Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
+            Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
+            f.ToolStripGuardarFicheroLOG.PerformClick()
+            Assert.False(oProyecto.grabar)
+        Finally
+            If f.Timer1.Enabled Then f.Toolconectar.PerformClick()
+            oProyecto.Simulacion_Activada = False
+        End Try
+        Dim s As New cSimula
+        s.Importar(grabado)
+        Assert.Equal(2, s.Lista.Count)
+        For i As Integer = 1 To 2
+            Assert.Equal(oSimula.Lista(i).GPS1_NMEA, s.Lista(i).GPS1_NMEA)
+            Assert.Equal(oSimula.Lista(i).GPS3_NMEA, s.Lista(i).GPS3_NMEA)
+        Next
+        Assert.Contains(File.ReadAllLines(grabado), Function(l) l.Contains(",DATA,VTX1_SUP,"))
+        File.Delete(log)
+        File.Delete(grabado)
+    End Sub
+
+End Class
