@@ -1840,13 +1840,13 @@ finloop:
         intervLonDec = (lon_deciTOP - lon_deciZER) / (Enterregg - 1)
         intervLatDec = (lat_deciTOP - lat_deciZER) / (Enterosd - 1)
 
-        ' Nearest node by Math.Round, which rounds exact halves to even. Example, EGM96 at lon
-        ' -3.7 and lat 40.1: lon_deci 356.3 gives columns 1426 and 1427, and round(199.6) gives
-        ' rows 200 and 201.
-        ItaLon = Math.Round((lon_deci - lon_deciZER) / intervLonDec) + 1
-        ItaLon1 = Math.Round((lon_deci - lon_deciZER) / intervLonDec) + 2
-        ItaLat = Math.Round((lat_deci - lat_deciZER) / intervLatDec)
-        ItaLat1 = Math.Round((lat_deci - lat_deciZER) / intervLatDec) + 1
+        ' The cell around the point: the node before it (Floor) and the next one, as 1-based
+        ' column and row numbers. Example, EGM96 at lon -3.7 and lat 40.1: lon_deci 356.3 gives
+        ' columns 1426 and 1427, and floor(199.6) gives rows 200 and 201 (40.25º and 40º).
+        ItaLon = Math.Floor((lon_deci - lon_deciZER) / intervLonDec) + 1
+        ItaLon1 = Math.Floor((lon_deci - lon_deciZER) / intervLonDec) + 2
+        ItaLat = Math.Floor((lat_deci - lat_deciZER) / intervLatDec) + 1
+        ItaLat1 = Math.Floor((lat_deci - lat_deciZER) / intervLatDec) + 2
 
         If Math.Truncate((lon_deci - lon_deciZER) / intervLonDec) + 1 > 0 Then
             ZonLon1 = lon_deciZER + (ItaLon - 1) * pasoLon
