@@ -446,8 +446,8 @@ Partial Public Class FormEditCalGeo
                 End If
             End If
             '
-            cargar_tabla()
-            cargar_tabla_elipsoides()
+            Modul_geodesia.cargar_tabla()
+            Modul_geodesia.cargar_tabla_elipsoides()
             '
             MsgBox(frase1, MsgBoxStyle.Information, frase0)
             '

@@ -15,15 +15,15 @@ Partial Public Class FormEditCalGeo
 
     Private Sub comboElipL_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles comboElipL.SelectedIndexChanged
 
-        ' Index 200 is never kept selected. Selecting 199 raises this event again, and that pass
-        ' leaves the index alone.
-        If comboElipL.SelectedIndex = 200 Then
-            comboElipL.SelectedIndex = 199
+        ' The separator (at totmattablaelipsoidesori) is never kept selected. Selecting the entry
+        ' before it raises this event again, and that pass leaves the index alone.
+        If comboElipL.SelectedIndex = totmattablaelipsoidesori Then
+            comboElipL.SelectedIndex = totmattablaelipsoidesori - 1
         End If
 
     End Sub
 
-    Private Sub comboElipL_TextChanged(sender As System.Object, e As System.EventArgs) Handles comboElipL.TextChanged
+    Private Sub comboElipL_TextChanged(sender As System.Object, e As System.EventArgs) Handles comboElipL.TextChanged, comboElipL.SelectedIndexChanged
         If AplicaOrigen = False Then
             buscarEnseñar_datosElipsoide()
         End If

@@ -78,7 +78,7 @@ Partial Public Class FormEditCalGeo
         ' The dialog signals cancel through vcadena1. On cancel, the list is not reloaded and the
         ' selection is kept.
         If vcadena1 = "cancelar" Then Exit Sub
-        cargar_tabla_elipsoides()
+        Modul_geodesia.cargar_tabla_elipsoides()
         rut_llenarlista_elipsoides()
         ' Selects the last entry, which assumes the reloaded list places the added ellipsoid at
         ' the end.
@@ -116,7 +116,7 @@ Partial Public Class FormEditCalGeo
     Private Sub menuElipAñadir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuElipAñadir.Click
         FormAñadir_Elipso.ShowDialog()
         If vcadena1 = "cancelar" Then Exit Sub
-        cargar_tabla_elipsoides()
+        Modul_geodesia.cargar_tabla_elipsoides()
         rut_llenarlista_elipsoides()
         comboElipL.SelectedIndex = comboElipL.Items.Count - 1
     End Sub
@@ -128,18 +128,19 @@ Partial Public Class FormEditCalGeo
         Dim tabla As regisElipsoide
         tabla = New regisElipsoide
 
-        ' Indexes below 200 show frase6 and are not deleted, and index 200 is ignored. Only
-        ' entries after 200 can be removed.
+        ' The program's ellipsoids (indexes below totmattablaelipsoidesori) show frase6 and are
+        ' not deleted, and the separator at totmattablaelipsoidesori is ignored. Only the user
+        ' entries after it can be removed.
         validar = comboElipL.SelectedIndex
-        If validar < 200 Then
+        If validar < totmattablaelipsoidesori Then
             MsgBox(frase6, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Atención")
             Exit Sub
-        ElseIf validar = 200 Then
+        ElseIf validar = totmattablaelipsoidesori Then
             Exit Sub
         End If
 
 
-        If validar > 200 Then
+        If validar > totmattablaelipsoidesori Then
             respuesta = MsgBox(frase7 & comboElipL.Text, MsgBoxStyle.YesNo, "Atención")
             If respuesta = MsgBoxResult.No Then
                 Exit Sub
@@ -205,9 +206,9 @@ Partial Public Class FormEditCalGeo
                     ' The file is closed on this early-exit path as well as after the loop, so it
                     ' is never left open.
                     FileClose(validar)
-                    cargar_tabla_elipsoides()
+                    Modul_geodesia.cargar_tabla_elipsoides()
                     rut_llenarlista_elipsoides()
-                    comboElipL.SelectedIndex = 196
+                    comboElipL.SelectedIndex = totmattablaelipsoidesori - 1
 
                     MsgBox(frase8, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Atención")
                     Exit Sub

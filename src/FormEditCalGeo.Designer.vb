@@ -297,6 +297,7 @@ Partial Class FormEditCalGeo
 		Me.comboElipL.FormattingEnabled = True
 		Me.comboElipL.Location = New System.Drawing.Point(181, 29)
 		Me.comboElipL.Name = "comboElipL"
+		Me.comboElipL.ContextMenuStrip = Me.ContextMenuElip
 		Me.comboElipL.Size = New System.Drawing.Size(140, 21)
 		Me.comboElipL.TabIndex = 1
 		'

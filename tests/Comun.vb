@@ -64,6 +64,45 @@ Module Programa
         reloj.Start()
     End Sub
 
+    ' cada formulario nuevo que se muestre pasa a manejador, hasta que se pare el reloj
+    Public Function Vigilar(manejador As Action(Of Form)) As Timer
+        Dim reloj As New Timer With {.Interval = 50}
+        Dim vistos As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        AddHandler reloj.Tick, Sub()
+                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                      If Not vistos.Contains(f) AndAlso f.Visible Then
+                                          vistos.Add(f)
+                                          Dim dialogo As Form = f
+                                          f.BeginInvoke(Sub() manejador(dialogo))
+                                          Exit Sub
+                                      End If
+                                  Next
+                              End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    ' contesta que sí a un mensaje (FormMsgBox o MsgBox)
+    Public Sub Contestar(d As Form)
+        If TypeOf d Is FormMsgBox Then
+            CType(d, FormMsgBox).boton1.PerformClick()
+        ElseIf Todos(d).Any(Function(c) c.Text = "Yes") Then
+            Pulsar(d, "Yes")
+        Else
+            d.Close()
+        End If
+    End Sub
+
+    ' elige el elemento de un combo; en los editables además se escribe (Mono no da TextChanged
+    ' al elegir)
+    Public Sub Elegir(c As ComboBox, valor As String)
+        If c.Items.Contains(valor) Then c.SelectedItem = valor
+        If c.DropDownStyle = ComboBoxStyle.DropDown Then
+            c.Text = ""
+            c.Text = valor
+        End If
+    End Sub
+
     ' pulsa el botón del diálogo cuyo texto es texto
     Public Sub Pulsar(f As Form, texto As String)
         For Each c As Control In Todos(f)

@@ -1,0 +1,134 @@
+Public Class EditorGeodesiaTests
+
+    Private Sub Borrar(fichero As String)
+        If File.Exists(Path.Combine(Carpeta, "Geoides", fichero)) Then File.Delete(Path.Combine(Carpeta, "Geoides", fichero))
+    End Sub
+
+    <Fact>
+    Sub Nuevo_pais_con_fila_TM_se_guarda_y_se_usa()
+        Dim f As Form1 = Principal()
+        Dim vecesGeodesia As Integer = 0
+        Dim reloj As Timer = Vigilar(Sub(d)
+                                         If TypeOf d Is Form_configGeodesia Then
+                                             Dim g As Form_configGeodesia = d
+                                             vecesGeodesia += 1
+                                             If vecesGeodesia = 1 Then
+                                                 g.Button_NuevoPais.PerformClick()
+                                                 Elegir(g.ComboPais, "Pruebalandia")
+                                                 g.Button_Aceptar.PerformClick()
+                                             End If
+                                         ElseIf TypeOf d Is FormSelec_1 Then
+                                             Todos(d).OfType(Of TextBox).First().Text = "Pruebalandia"
+                                             CType(d, FormSelec_1).Button_Aceptar.PerformClick()
+                                         ElseIf TypeOf d Is FormEditCalGeo Then
+                                             Dim ed As FormEditCalGeo = d
+                                             Elegir(ed.ComboProyec, "Transversal Mercator")
+                                             Elegir(ed.comboElipL, "WGS84")
+                                             ed.textZona.Text = "Z30"
+                                             ed.textLonCentral.Text = "3"
+                                             Elegir(ed.comboLongitud, "W")
+                                             ed.textLadCentral.Text = "0"
+                                             Elegir(ed.comboHemisferio, "N")
+                                             Elegir(ed.comboLocalizacion, "N")
+                                             ed.textFalsoE.Text = "500000"
+                                             ed.textFalsoN.Text = "0"
+                                             ed.textFacEscala.Text = "0.9996"
+                                             Elegir(ed.comboLonPos, "E")
+                                             Elegir(ed.comboLadPos, "N")
+                                             ed.comboMetodo.SelectedIndex = 0
+                                             ed.textDatum.Text = "WGS84"
+                                             For Each t As TextBox In {ed.textXde, ed.textYde, ed.textZde, ed.textXa, ed.textYa, ed.textZa}
+                                                 t.Text = "0"
+                                             Next
+                                             ed.Button_Guardar.PerformClick()
+                                         Else
+                                             Contestar(d)
+                                         End If
+                                     End Sub)
+        Try
+            f.ToolconfigGeodesia.PerformClick()
+        Finally
+            reloj.Stop()
+        End Try
+        Try
+            Assert.Equal("Pruebalandia", oProyecto.geo_txtPais)
+            Assert.Equal("Z30/WGS84", oProyecto.geo_txtDatum)
+            Dim x, y, h, z, n As Double
+            calcular_Proyectadas("00341.2500", "4025.5000", 0, 0, x, y, h, z, n)
+            Assert.Equal(441680.42, x, 2)
+        Finally
+            Borrar("Geodesica2.tab")
+            cargar_tabla()
+            ReponerIni()
+            oProyecto.CargarGeodesia()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Fila_del_programa_se_ve_sin_poder_guardar()
+        Dim f As Form1 = Principal()
+        Dim guardar As Boolean = True, zona As String = ""
+        Dim reloj As Timer = Vigilar(Sub(d)
+                                         If TypeOf d Is Form_configGeodesia Then
+                                             CType(d, Form_configGeodesia).EditProyec.PerformClick()
+                                             CType(d, Form_configGeodesia).Button_Cancelar.PerformClick()
+                                         ElseIf TypeOf d Is FormEditCalGeo Then
+                                             Dim ed As FormEditCalGeo = d
+                                             guardar = ed.Button_Guardar.Enabled
+                                             zona = ed.textZona.Text
+                                             ed.Button_Cancelar.PerformClick()
+                                         Else
+                                             Contestar(d)
+                                         End If
+                                     End Sub)
+        Try
+            f.ToolconfigGeodesia.PerformClick()
+        Finally
+            reloj.Stop()
+        End Try
+        Assert.False(guardar)
+        Assert.Equal("30 North", zona)
+    End Sub
+
+    <Fact>
+    Sub Elipsoide_de_usuario_se_añade_y_se_borra()
+        Dim f As Form1 = Principal()
+        Dim añadido As String = "", tras As Integer = -1
+        Dim reloj As Timer = Vigilar(Sub(d)
+                                         If TypeOf d Is Form_configGeodesia Then
+                                             CType(d, Form_configGeodesia).Button_NuevoPais.PerformClick()
+                                             CType(d, Form_configGeodesia).Button_Cancelar.PerformClick()
+                                         ElseIf TypeOf d Is FormSelec_1 Then
+                                             Todos(d).OfType(Of TextBox).First().Text = "Elipsolandia"
+                                             CType(d, FormSelec_1).Button_Aceptar.PerformClick()
+                                         ElseIf TypeOf d Is FormEditCalGeo Then
+                                             Dim ed As FormEditCalGeo = d
+                                             ed.menuElipAñadir.PerformClick()
+                                             añadido = ed.comboElipL.Text & "|" & ed.textAlocal.Text & "|" & ed.comboElipL.SelectedIndex
+                                             ed.menuElipEliminar.PerformClick()
+                                             tras = ed.comboElipL.Items.Count
+                                             ed.Button_Cancelar.PerformClick()
+                                         ElseIf TypeOf d Is FormAñadir_Elipso Then
+                                             Dim el As FormAñadir_Elipso = d
+                                             el.textNomElip.Text = "Clarke 1880"
+                                             el.textachatalocal.Text = "293.465"
+                                             el.textAlocal.Text = "6378249.145"
+                                             el.Button_Guardar.PerformClick()
+                                         Else
+                                             Contestar(d)
+                                         End If
+                                     End Sub)
+        Try
+            f.ToolconfigGeodesia.PerformClick()
+        Finally
+            reloj.Stop()
+            Borrar("Elipsoide2.tab")
+            Borrar("Geodesica2.tab")
+            cargar_tabla_elipsoides()
+        End Try
+        ' tras el separador, en el índice 7
+        Assert.Equal("Clarke 1880|6378249.145000|7", añadido)
+        Assert.Equal(6, tras)
+    End Sub
+
+End Class
