@@ -93,6 +93,14 @@ Module Programa
         End If
     End Sub
 
+    ' para el reloj y finaliza ya los diálogos cerrados (Mono los finaliza al salir, cuando sus
+    ' fuentes ya no sirven)
+    Public Sub Parar(reloj As Timer)
+        reloj.Stop()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
     ' elige el elemento de un combo; en los editables además se escribe (Mono no da TextChanged
     ' al elegir)
     Public Sub Elegir(c As ComboBox, valor As String)

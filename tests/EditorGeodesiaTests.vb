@@ -48,7 +48,7 @@ Public Class EditorGeodesiaTests
         Try
             f.ToolconfigGeodesia.PerformClick()
         Finally
-            reloj.Stop()
+            Parar(reloj)
         End Try
         Try
             Assert.Equal("Pruebalandia", oProyecto.geo_txtPais)
@@ -84,7 +84,7 @@ Public Class EditorGeodesiaTests
         Try
             f.ToolconfigGeodesia.PerformClick()
         Finally
-            reloj.Stop()
+            Parar(reloj)
         End Try
         Assert.False(guardar)
         Assert.Equal("30 North", zona)
@@ -121,7 +121,7 @@ Public Class EditorGeodesiaTests
         Try
             f.ToolconfigGeodesia.PerformClick()
         Finally
-            reloj.Stop()
+            Parar(reloj)
             Borrar("Elipsoide2.tab")
             Borrar("Geodesica2.tab")
             cargar_tabla_elipsoides()
