@@ -47,8 +47,25 @@ Module Programa
         Return objeto.GetType().GetProperty(nombre, todos).GetValue(objeto)
     End Function
 
+    ' diálogos ya contestados: se liberan al cerrarse (Mono finaliza al salir los que quedan, y
+    ' para entonces sus fuentes ya no sirven)
+    Private ReadOnly dialogos As New List(Of Form)
+
+    Public Sub Limpiar()
+        For Each d As Form In dialogos.ToList()
+            ' los de Windows Forms (ficheros, mensajes) los gestiona su componente
+            If Not d.Visible And Not d.GetType().FullName.StartsWith("System.Windows.Forms.") Then
+                d.Dispose()
+                dialogos.Remove(d)
+            End If
+        Next
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
     ' contesta el próximo diálogo modal que se abra: accion recibe el formulario abierto
     Public Sub AlAbrirse(accion As Action(Of Form))
+        Limpiar()
         Dim reloj As New Timer With {.Interval = 50}
         Dim previos As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         AddHandler reloj.Tick, Sub()
@@ -56,6 +73,7 @@ Module Programa
                                       If Not previos.Contains(f) AndAlso f.Visible Then
                                           reloj.Stop()
                                           reloj.Dispose()
+                                          dialogos.Add(f)
                                           accion(f)
                                           Exit Sub
                                       End If
@@ -66,12 +84,14 @@ Module Programa
 
     ' cada formulario nuevo que se muestre pasa a manejador, hasta que se pare el reloj
     Public Function Vigilar(manejador As Action(Of Form)) As Timer
+        Limpiar()
         Dim reloj As New Timer With {.Interval = 50}
         Dim vistos As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         AddHandler reloj.Tick, Sub()
                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                       If Not vistos.Contains(f) AndAlso f.Visible Then
                                           vistos.Add(f)
+                                          dialogos.Add(f)
                                           Dim dialogo As Form = f
                                           f.BeginInvoke(Sub() manejador(dialogo))
                                           Exit Sub
@@ -97,8 +117,7 @@ Module Programa
     ' fuentes ya no sirven)
     Public Sub Parar(reloj As Timer)
         reloj.Stop()
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
+        Limpiar()
     End Sub
 
     ' elige el elemento de un combo; en los editables además se escribe (Mono no da TextChanged
