@@ -477,10 +477,6 @@ Partial Module Modul_graficos
 						Do While Not EOF(noent)
 							codigo = LineInput(noent)
 							texto = LineInput(noent)
-							If Trim(codigo) = "0" And texto = "ENDSEC" Then
-								FileClose(noent)
-								GoTo 1000
-							End If
 							If Trim(codigo) = "62" Then
 								pnumcolor = CInt(Val(texto))
 							End If
@@ -554,10 +550,6 @@ Partial Module Modul_graficos
 						Do While Not EOF(noent)
 							codigo = LineInput(noent)
 							texto = LineInput(noent)
-							If Trim(codigo) = "0" And texto = "ENDSEC" Then
-								FileClose(noent)
-								GoTo 1000
-							End If
 							If Trim(codigo) = "62" Then
 								pnumcolor = CInt(Val(texto))
 							End If
@@ -623,10 +615,6 @@ Partial Module Modul_graficos
 						Do While Not EOF(noent)
 							codigo = LineInput(noent)
 							texto = LineInput(noent)
-							If Trim(codigo) = "0" And texto = "ENDSEC" Then
-								FileClose(noent)
-								GoTo 1000
-							End If
 							If Trim(codigo) = "62" Then
 								pnumcolor = CInt(Val(texto))
 							End If
@@ -687,10 +675,6 @@ Partial Module Modul_graficos
 						Do While Not EOF(noent)
 							codigo = LineInput(noent)
 							texto = LineInput(noent)
-							If Trim(codigo) = "0" And texto = "ENDSEC" Then
-								FileClose(noent)
-								GoTo 1000
-							End If
 							If Trim(codigo) = "62" Then
 								pnumcolor = CInt(Val(texto))
 							End If

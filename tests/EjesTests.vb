@@ -1,0 +1,92 @@
+Public Class EjesTests
+
+    ' abre Ficheros desde Form1; manejador recibe cada diálogo
+    Private Sub Ficheros(manejador As Action(Of Form))
+        Dim reloj As Timer = Vigilar(Sub(d)
+                                         If TypeOf d Is FormMsgBox Or d.GetType().Name = "MessageBoxForm" Then Contestar(d) Else manejador(d)
+                                     End Sub)
+        Try
+            Principal().ToolconfigArchivos.PerformClick()
+        Finally
+            Parar(reloj)
+        End Try
+    End Sub
+
+    Private Sub Quitar()
+        oProyecto.nomEje = "" : oProyecto.nomDXF_1 = "" : oProyecto.nomCajonFondeado = ""
+        alisteje.Clear() : alist1.Clear()
+        ejecargado = False : fondo1cargado = False : cajonfondeadocargado = False
+        ReponerIni()
+    End Sub
+
+    <Fact>
+    Sub Eje_recto_generado_se_carga_y_da_PK_y_distancia()
+        Dim mpl As String = Path.Combine(Path.GetTempPath(), "recta" & Guid.NewGuid.ToString("N") & ".mpl")
+        Try
+            Ficheros(Sub(d)
+                         If TypeOf d Is Form_configArchivos Then
+                             Dim a As Form_configArchivos = d
+                             a.generarFichEje.PerformClick()
+                             a.Button_Aceptar.PerformClick()
+                         ElseIf TypeOf d Is Form_entraEje Then
+                             Dim g As Form_entraEje = d
+                             g.txtFicheroEje.Text = mpl
+                             g.txtX1.Text = "1000" : g.txtY1.Text = "2000"
+                             g.txtX2.Text = "1060" : g.txty2.Text = "2080"
+                             g.Button_Aceptar.PerformClick()
+                         End If
+                     End Sub)
+            Assert.True(ejecargado)
+            Assert.Equal("Data Convert", oProyecto.eje_formato)
+            Dim dist, pk, x, y As Double, proyectado As Boolean
+            rut_calcula_DistPK(alisteje, 1038, 2034, dist, pk, x, y, proyectado)
+            Assert.True(proyectado)
+            Assert.Equal(50, pk, 3)
+            Assert.Equal(10, dist, 3)
+            ' la extensión del eje llega al final de la recta
+            Dim x0, y0, x1, y1 As Double
+            hallar_minmaxEje(alisteje, x0, y0, x1, y1)
+            Assert.Equal(1060, x1, 3)
+            Assert.Equal(2080, y1, 3)
+        Finally
+            Quitar()
+            File.Delete(mpl)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Fondo_DXF_y_cajon_fondeado_se_cargan()
+        Dim dxf As String = Path.Combine(Path.GetTempPath(), "fondo" & Guid.NewGuid.ToString("N") & ".dxf")
+        Dim fondeado As String = Path.Combine(Path.GetTempPath(), "fondeado" & Guid.NewGuid.ToString("N") & ".txt")
+        File.WriteAllLines(dxf, {"0", "SECTION", "2", "ENTITIES",
+                                 "0", "LINE", "8", "MUELLE", "10", "0", "20", "0", "11", "100", "21", "50",
+                                 "0", "LWPOLYLINE", "8", "MUELLE", "90", "3", "70", "0", "10", "0", "20", "10", "10", "20", "20", "10", "10", "40", "20", "30",
+                                 "0", "TEXT", "8", "TEXTOS", "10", "5", "20", "5", "40", "2", "1", "Dique",
+                                 "0", "CIRCLE", "8", "MUELLE", "10", "200", "20", "300", "40", "7.5",
+                                 "0", "ENDSEC", "0", "EOF"})
+        File.WriteAllLines(fondeado, {"* cajón fondeado", "V1 0 440000.0 4475000.0", "V2 0 440000.0 4475020.0", "V3 0 440010.0 4475020.0", "V4 0 440010.0 4475000.0"})
+        Try
+            oProyecto.ultimoFich_fondosDXF1 = dxf : fondo1cargado = False
+            oProyecto.ultimoFich_cajonfondeado = fondeado : cajonfondeadocargado = False
+            Ficheros(Sub(d)
+                         If TypeOf d Is Form_configArchivos Then CType(d, Form_configArchivos).Button_Aceptar.PerformClick()
+                     End Sub)
+            Assert.True(fondo1cargado)
+            Dim tipos As List(Of String) = alist1.Cast(Of regisfondo).Select(Function(r) Trim(r.ftipo)).ToList()
+            Assert.Contains("recta", tipos)
+            Assert.Contains("texto", tipos)
+            ' la última entidad antes de ENDSEC también se carga
+            Dim circulo As regisfondo = alist1.Cast(Of regisfondo).Single(Function(r) Trim(r.ftipo) = "circulo")
+            Assert.Equal(7.5, circulo.fx2)
+            Assert.Equal(300, ymaxDXF1, 3)
+            Assert.True(cajonfondeadocargado)
+            Assert.Equal(4475020.0, CDbl(oCajon.mat_Vfonde(2, 2)))
+            Assert.True(Principal().tlp5checkCajonFondeado.Enabled)
+        Finally
+            Quitar()
+            File.Delete(dxf)
+            File.Delete(fondeado)
+        End Try
+    End Sub
+
+End Class
