@@ -291,19 +291,19 @@ Partial Public Class Form1
                     Next
                 End If
 
-                ' tablaG row 0 is oEquipo, row 1 oEquipo2 and row 2 oEquipo3. gridGPS is indexed
-                ' column first, so gridGPS(c, r) colours column c of row r, here columns 1 to 5.
+                ' tablaG row 0 is oEquipo, row 1 oEquipo2 and row 2 oEquipo3. Form_verticesXYZ.gridGPS is indexed
+                ' column first, so Form_verticesXYZ.gridGPS(c, r) colours column c of row r, here columns 1 to 5.
                 If oEquipo.Estado = 0 Then
                     tablaG.Rows(0)(1) = "- - -"
-                    gridGPS(0 + 1, 0).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(0 + 1, 0).Style.BackColor = Color.Pink
                     tablaG.Rows(0)(2) = "- - -"
-                    gridGPS(1 + 1, 0).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(1 + 1, 0).Style.BackColor = Color.Pink
                     tablaG.Rows(0)(3) = "- - -"
-                    gridGPS(2 + 1, 0).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(2 + 1, 0).Style.BackColor = Color.Pink
                     tablaG.Rows(0)(4) = "- - -"
-                    gridGPS(3 + 1, 0).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(3 + 1, 0).Style.BackColor = Color.Pink
                     tablaG.Rows(0)(5) = "- - -"
-                    gridGPS(4 + 1, 0).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(4 + 1, 0).Style.BackColor = Color.Pink
                 Else
                     ' A reporting receiver that is not projected still shows its coordinates, with
                     ' dashes for chainage and axis distance.
@@ -329,15 +329,15 @@ Partial Public Class Form1
 
                 If oEquipo2.Estado = 0 Then
                     tablaG.Rows(1)(1) = "- - -"
-                    gridGPS(0 + 1, 0 + 1).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(0 + 1, 0 + 1).Style.BackColor = Color.Pink
                     tablaG.Rows(1)(2) = "- - -"
-                    gridGPS(1 + 1, 0 + 1).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(1 + 1, 0 + 1).Style.BackColor = Color.Pink
                     tablaG.Rows(1)(3) = "- - -"
-                    gridGPS(2 + 1, 0 + 1).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(2 + 1, 0 + 1).Style.BackColor = Color.Pink
                     tablaG.Rows(1)(4) = "- - -"
-                    gridGPS(3 + 1, 0 + 1).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(3 + 1, 0 + 1).Style.BackColor = Color.Pink
                     tablaG.Rows(1)(5) = "- - -"
-                    gridGPS(4 + 1, 0 + 1).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(4 + 1, 0 + 1).Style.BackColor = Color.Pink
                 Else
                     If oProyecto.GPS2_proyectado = False Then
                         PKstr = "- - -"
@@ -360,15 +360,15 @@ Partial Public Class Form1
 
                 If oEquipo3.Estado = 0 Then
                     tablaG.Rows(2)(1) = "- - -"
-                    gridGPS(0 + 1, 0 + 2).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(0 + 1, 0 + 2).Style.BackColor = Color.Pink
                     tablaG.Rows(2)(2) = "- - -"
-                    gridGPS(1 + 1, 0 + 2).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(1 + 1, 0 + 2).Style.BackColor = Color.Pink
                     tablaG.Rows(2)(3) = "- - -"
-                    gridGPS(2 + 1, 0 + 2).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(2 + 1, 0 + 2).Style.BackColor = Color.Pink
                     tablaG.Rows(2)(4) = "- - -"
-                    gridGPS(3 + 1, 0 + 2).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(3 + 1, 0 + 2).Style.BackColor = Color.Pink
                     tablaG.Rows(2)(5) = "- - -"
-                    gridGPS(4 + 1, 0 + 2).Style.BackColor = Color.Pink
+                    Form_verticesXYZ.gridGPS(4 + 1, 0 + 2).Style.BackColor = Color.Pink
                 Else
                     If oProyecto.GPS3_proyectado = False Then
                         PKstr = "- - -"

@@ -104,6 +104,8 @@ Public Class Form_verticesXYZ
         ' Exportar_Enabled is True while the export runs. It is reset on a blank file name and
         ' again after the export ends.
         Exportar_Enabled = True
+        ' A failed export must not leave the tables stopped.
+        Try
 
         Dim i As Integer
         Dim sano As String
@@ -209,7 +211,9 @@ Public Class Form_verticesXYZ
             MsgBox(frase3, vbInformation, frase0)           'msg. aviso
         End If
 
-        Exportar_Enabled = False
+        Finally
+            Exportar_Enabled = False
+        End Try
 
     End Sub
 

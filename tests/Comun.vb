@@ -142,7 +142,8 @@ Module Programa
     End Sub
 
     ' contesta un diálogo de fichero (Mono): escribe la ruta y pulsa Save u Open
-    Public Sub ElegirFichero(d As Form, ruta As String)
+    Public Sub ElegirFichero(d As Form, ruta As String, Optional filtro As Integer = 0)
+        If filtro > 0 Then Todos(d).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = filtro - 1
         Todos(d).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
         CType(Todos(d).First(Function(c) TypeOf c Is Button AndAlso (c.Text = "Save" Or c.Text = "Open")), Button).PerformClick()
     End Sub

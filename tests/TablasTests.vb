@@ -1,0 +1,72 @@
+Imports ClosedXML.Excel
+
+Public Class TablasTests
+
+    ' reproduce un registro con la tabla completa abierta y exporta en el formato dado
+    Private Function Exportar(formato As Integer, fichero As String) As Form_verticesXYZ
+        Dim f As Form1 = Principal()
+        Dim log As String = Path.Combine(Path.GetTempPath(), "tab_" & Guid.NewGuid.ToString & ".log")
+        EscribirLog(log, 1)
+        oProyecto.Simulacion_Activada = True
+        oSimula = New cSimula
+        oSimula.Importar(log)
+        SimulacionContador = 1
+        f.ToolStripVisualizarTablaDeDatosCompleta.PerformClick()
+        Dim tablas As Form_verticesXYZ = Colocación_Bloques_1.My.MyProject.Forms.Form_verticesXYZ
+        Try
+            f.Toolconectar.PerformClick()
+            Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
+            Dim reloj As Timer = Vigilar(Sub(d)
+                                             If d.GetType().Name = "MessageBoxForm" Then d.Close() Else ElegirFichero(d, fichero, formato)
+                                         End Sub)
+            Try
+                tablas.Button_Exportar.PerformClick()
+            Finally
+                Parar(reloj)
+            End Try
+        Finally
+            f.Toolconectar.PerformClick()
+            oProyecto.Simulacion_Activada = False
+            File.Delete(log)
+        End Try
+        Return tablas
+    End Function
+
+    <Fact>
+    Sub Tabla_completa_se_refresca_y_exporta_texto_de_los_GPS()
+        Dim fichero As String = Path.Combine(Path.GetTempPath(), "gps" & Guid.NewGuid.ToString("N") & ".txt")
+        Dim tablas As Form_verticesXYZ = Exportar(1, fichero)
+        Try
+            Dim eq1 As cEquipo = Campo(Principal(), "oEquipo")
+            Dim este As String = Format(eq1.UTM_Este, "0.000")
+            Assert.Equal(Format(eq1.UTM_Este, ssDecimal), CStr(tablas.gridGPS(1, 0).Value))
+            Dim lineas() As String = File.ReadAllLines(fichero)
+            Assert.Equal(leeretiqueta("verticesXYZ", "frase4"), lineas(3))
+            Assert.StartsWith("GPS 1", lineas(4))
+            Assert.Contains(este, lineas(4))
+            Assert.False(tablas.Exportar_Enabled)
+        Finally
+            tablas.Close()
+            File.Delete(fichero)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Informe_xlsx_lleva_los_valores_del_cajon()
+        Dim fichero As String = Path.Combine(Path.GetTempPath(), "informe" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim tablas As Form_verticesXYZ = Exportar(6, fichero)
+        Try
+            Using libro As New XLWorkbook(fichero)
+                Dim hoja As IXLWorksheet = libro.Worksheet(1)
+                Assert.Equal("Region/Country:  UTM", hoja.Cell("A6").GetString())
+                Assert.Equal(oProyecto.cajon_Largo, hoja.Cell("A12").GetDouble())
+                Assert.Equal(oProyecto.cajon_BoffsetY, hoja.Cell("C17").GetDouble())
+                Assert.Equal("GPS1", hoja.Cell("E16").GetString())
+            End Using
+        Finally
+            tablas.Close()
+            File.Delete(fichero)
+        End Try
+    End Sub
+
+End Class
