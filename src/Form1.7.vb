@@ -158,7 +158,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Toolzoomventana_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Toolzoomventana.Click
+    Private Sub Toolzoomventana_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Toolzoomventana.Click, ToolStripZoomVentana.Click
         ' This only arms the window zoom. Nothing is redrawn here, and zoom stays 3 after the
         ' handler returns.
         zoom = 3

@@ -311,9 +311,8 @@ Partial Public Class Form1
             oProyecto.tablelayout1activado = False
         End If
         reordenar_ventana_sup()
-        Dim defecto_sup As Integer
         ventaplan.Width = Me.Width - 18 - ventaplan.Left
-        ventaplan.Height = Me.Height - defecto_sup - 67
+        ventaplan.Height = Me.Height - ventaplan.Top - 67
         rut_redimensiona_VerPerfil()
     End Sub
     Public Sub reordenar_ventana_sup()

@@ -261,7 +261,7 @@ Partial Module Modul_graficos
     End Sub
     ''' <summary>
     ''' This rotates the pixel by angulo, in radians, around the given mid pixel, then inverts the
-    ''' map transform. The result goes to coordenadax and coordenaday. For example, escala 2, increx
+    ''' map transform. The result goes to Xcoor and Ycoor. For example, escala 2, increx
     ''' 10 and xmin 500 turn bx 110 into (110 - 10) / 2 + 500 = 550.
     ''' </summary>
     Public Sub conversion_pixel_coordenada(ByVal Xpixel As Integer, ByVal Ypixel As Integer, ByVal Xmediopixel As Integer, ByVal Ymediopixel As Integer, ByVal angulo As Single, ByRef Xcoor As Double, ByRef Ycoor As Double)
@@ -281,10 +281,10 @@ Partial Module Modul_graficos
         bx = bx + Xmediopixel
         by = by + Ymediopixel
 
-        coordenadax = ((bx - increx) / escala) + xmin
+        Xcoor = ((bx - increx) / escala) + xmin
         ' The y axis is flipped against alturaventana because screen y grows downward while
         ' northing grows upward.
-        coordenaday = (((alturaventana - by - 3) - increy) / escala) + ymin
+        Ycoor = (((alturaventana - by - 3) - increy) / escala) + ymin
 
 
     End Sub
