@@ -90,3 +90,83 @@ Public Class EjesTests
     End Sub
 
 End Class
+
+Public Class LandXmlTests
+
+    Private Shared Function Fichero() As String
+        Dim xml As String = Path.Combine(Path.GetTempPath(), "ejes" & Guid.NewGuid.ToString("N") & ".xml")
+        File.WriteAllLines(xml, {
+            "<?xml version=""1.0""?>",
+            "<LandXML version=""1.2"">",
+            "  <Units>",
+            "    <Metric linearUnit=""meter"" angularUnit=""decimal degrees""/>",
+            "  </Units>",
+            "  <Alignments>",
+            "    <Alignment name=""Eje A"" length=""50"" staStart=""0"">",
+            "      <CoordGeom>",
+            "        <Line dir=""0"" length=""50"">",
+            "          <Start>0 0</Start>",
+            "          <End>0 50</End>",
+            "        </Line>",
+            "      </CoordGeom>",
+            "    </Alignment>",
+            "    <Alignment name=""Eje B"" length=""100"" staStart=""0"">",
+            "      <CoordGeom>",
+            "        <Line dir=""53.13010235"" length=""100"">",
+            "          <Start>2000 1000</Start>",
+            "          <End>2080 1060</End>",
+            "        </Line>",
+            "      </CoordGeom>",
+            "    </Alignment>",
+            "  </Alignments>",
+            "</LandXML>"})
+        Return xml
+    End Function
+
+    ' carga el LandXML como Ficheros (cargar_eje) eligiendo en Form_selec_Eje
+    Private Function Cargar(xml As String, eleccion As String) As String
+        Dim lista As String = ""
+        Dim reloj As Timer = Vigilar(Sub(d)
+                                         If TypeOf d Is Form_selec_Eje Then
+                                             Dim s As Form_selec_Eje = d
+                                             lista = String.Join("|", s.listaEjes.Items.Cast(Of String))
+                                             If eleccion = "" Then
+                                                 s.Button_Cancelar.PerformClick()
+                                             Else
+                                                 s.listaEjes.SelectedItem = eleccion
+                                                 s.Button_Aceptar.PerformClick()
+                                             End If
+                                         Else
+                                             d.Close()
+                                         End If
+                                     End Sub)
+        Try
+            alisteje.Clear()
+            cargar_eje(xml, "LANDXML", alisteje)
+        Finally
+            Parar(reloj)
+        End Try
+        Return lista
+    End Function
+
+    <Fact>
+    Sub LandXML_con_dos_ejes_pregunta_cual()
+        Principal()
+        Dim xml As String = Fichero()
+        Try
+            Assert.Equal("Eje A|Eje B", Cargar(xml, "Eje B"))
+            Dim dist, pk, x, y As Double, proyectado As Boolean
+            rut_calcula_DistPK(alisteje, 1038, 2034, dist, pk, x, y, proyectado)
+            Assert.Equal(50, pk, 3)
+            Assert.Equal(10, dist, 3)
+            ' cancelar deja el eje sin cargar
+            Cargar(xml, "")
+            Assert.Equal("", ejeseleccionado)
+            Assert.Equal(0, alisteje.Count)
+        Finally
+            alisteje.Clear()
+            File.Delete(xml)
+        End Try
+    End Sub
+
+End Class

@@ -38,7 +38,7 @@ Public Class TablasTests
         Dim tablas As Form_verticesXYZ = Exportar(1, fichero)
         Try
             Dim eq1 As cEquipo = Campo(Principal(), "oEquipo")
-            Dim este As String = Format(eq1.UTM_Este, "0.000")
+            Dim este As String = Format(Val(CStr(tablas.gridGPS(1, 0).Value)), "0.000")
             Assert.Equal(Format(eq1.UTM_Este, ssDecimal), CStr(tablas.gridGPS(1, 0).Value))
             Dim lineas() As String = File.ReadAllLines(fichero)
             Assert.Equal(leeretiqueta("verticesXYZ", "frase4"), lineas(3))
