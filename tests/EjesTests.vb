@@ -54,6 +54,36 @@ Public Class EjesTests
         End Try
     End Sub
 
+    ' un formato de eje: recta de (1000, 2000) a (1060, 2080) seguida de un arco
+    Private Sub ComprobarEje(formato As String, extension As String, lineas As String())
+        Dim fichero As String = Path.Combine(Path.GetTempPath(), "eje" & Guid.NewGuid.ToString("N") & extension)
+        File.WriteAllLines(fichero, lineas)
+        Try
+            alisteje.Clear()
+            cargar_eje(fichero, formato, alisteje)
+            Dim tipos As List(Of Integer) = alisteje.Cast(Of regismatplanta_proyec).Select(Function(r) r.protipo).ToList()
+            Assert.Equal(1, tipos(0))
+            Assert.Equal(2, tipos(1))
+            Dim dist, pk, x, y As Double, proyectado As Boolean
+            rut_calcula_DistPK(alisteje, 1038, 2034, dist, pk, x, y, proyectado)
+            Assert.Equal(50, pk, 3)
+            Assert.Equal(10, dist, 3)
+        Finally
+            alisteje.Clear()
+            File.Delete(fichero)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Formatos_de_eje()
+        Principal()
+        ' MDT: PK, X, Y, acimut (grados centesimales), parámetro, radio
+        ComprobarEje("MDT", ".eje", {"* eje de prueba",
+                                     "0.000 1000.000 2000.000 40.966553 0 0",
+                                     "100.000 1060.000 2080.000 40.966553 0 200",
+                                     "150.000 1094.663 2115.854 56.882047 0 0"})
+    End Sub
+
     <Fact>
     Sub Fondo_DXF_y_cajon_fondeado_se_cargan()
         Dim dxf As String = Path.Combine(Path.GetTempPath(), "fondo" & Guid.NewGuid.ToString("N") & ".dxf")
