@@ -82,6 +82,11 @@ Public Class EjesTests
                                      "0.000 1000.000 2000.000 40.966553 0 0",
                                      "100.000 1060.000 2080.000 40.966553 0 200",
                                      "150.000 1094.663 2115.854 56.882047 0 0"})
+        ' CLIP: cabecera *PLT; PK, X, Y, acimut, radio y parámetro del tramo que acaba en el punto
+        ComprobarEje("CLIP", ".plt", {"*PLT eje de prueba",
+                                      "0.000 1000.000 2000.000 40.966553 0 0",
+                                      "100.000 1060.000 2080.000 40.966553 0 0",
+                                      "150.000 1094.663 2115.854 56.882047 200 0"})
     End Sub
 
     <Fact>
