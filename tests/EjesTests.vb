@@ -91,6 +91,10 @@ Public Class EjesTests
         ComprobarEje("CARTOMAP", ".txt", {"0+000.000 1000.000 2000.000 0 40.966553 100.000 RECTA 0 0",
                                           "0+100.000 1060.000 2080.000 0 40.966553 50.000 CURVA 200 0",
                                           "0+150.000 1094.663 2115.854 0 56.882047 0 FIN 0 0"})
+        ' PROTOPO: bloques A(1..7) = PK, X, Y, acimut, radio, parámetro, tipo; el último solo el PK
+        ComprobarEje("PROTOPO", ".asc", {"A(1)=0", "A(2)=1000", "A(3)=2000", "A(4)=40.966553", "A(5)=0", "A(6)=0", "A(7)=1",
+                                         "A(1)=100", "A(2)=1060", "A(3)=2080", "A(4)=40.966553", "A(5)=200", "A(6)=0", "A(7)=2",
+                                         "A(1)=150"})
     End Sub
 
     <Fact>
