@@ -95,6 +95,12 @@ Public Class EjesTests
         ComprobarEje("PROTOPO", ".asc", {"A(1)=0", "A(2)=1000", "A(3)=2000", "A(4)=40.966553", "A(5)=0", "A(6)=0", "A(7)=1",
                                          "A(1)=100", "A(2)=1060", "A(3)=2080", "A(4)=40.966553", "A(5)=200", "A(6)=0", "A(7)=2",
                                          "A(1)=150"})
+        ' SIERRASOFT: tipo (0 recta, 1 arco), X, Y, acimut, longitud, radio, parámetro
+        ComprobarEje("SIERRASOFT", ".gdx", {"START_STATION 0", "HORIZONTAL_ALIGNMENT",
+                                            "0 1000.000 2000.000 40.966553 100.000 0 0",
+                                            "1 1060.000 2080.000 40.966553 50.000 200 0",
+                                            "0 1094.663 2115.854 56.882047 0 0 0",
+                                            "END HORIZONTAL_ALIGNMENT"})
     End Sub
 
     <Fact>
