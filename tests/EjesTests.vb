@@ -101,6 +101,11 @@ Public Class EjesTests
                                             "1 1060.000 2080.000 40.966553 50.000 200 0",
                                             "0 1094.663 2115.854 56.882047 0 0 0",
                                             "END HORIZONTAL_ALIGNMENT"})
+        ' MXROAD: nº, X, Y, Z, PK, acimut, radio, x0, y0, tipo de tramo, z; 999 acaba
+        ComprobarEje("MXROAD", ".txt", {"1 1000.000 2000.000 0 0.000 40.966553 0 0 0 ST 0",
+                                        "2 1060.000 2080.000 0 100.000 40.966553 200 0 0 PC 0",
+                                        "3 1094.663 2115.854 0 150.000 56.882047 0 0 0 ST 0",
+                                        "999"})
     End Sub
 
     <Fact>
