@@ -106,6 +106,10 @@ Public Class EjesTests
                                         "2 1060.000 2080.000 0 100.000 40.966553 200 0 0 PC 0",
                                         "3 1094.663 2115.854 0 150.000 56.882047 0 0 0 ST 0",
                                         "999"})
+        ' HTRAZADO: nº, tipo, PK, longitud, X, Y, acimut, radio; cada elemento lleva una línea más
+        ComprobarEje("HTRAZADO", ".sal", {"1 RECTA 0.000 100.000 1000.000 2000.000 40.966553", "  -",
+                                          "2 CIRC. 100.000 50.000 1060.000 2080.000 40.966553 200", "  -",
+                                          "3 RECTA 150.000 0.000 1094.663 2115.854 56.882047", "  -"})
     End Sub
 
     <Fact>
