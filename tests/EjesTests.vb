@@ -110,6 +110,10 @@ Public Class EjesTests
         ComprobarEje("HTRAZADO", ".sal", {"1 RECTA 0.000 100.000 1000.000 2000.000 40.966553", "  -",
                                           "2 CIRC. 100.000 50.000 1060.000 2080.000 40.966553 200", "  -",
                                           "3 RECTA 150.000 0.000 1094.663 2115.854 56.882047", "  -"})
+        ' ISPOL: PK inicial; tipo (1 recta, 2 curva), longitud, X, Y, -, -, acimut, radio
+        ComprobarEje("ISPOL", ".ali", {"# eje de prueba", "0",
+                                       "1 100.000 1000.000 2000.000 0 0 40.966553 0",
+                                       "2 50.000 1060.000 2080.000 0 0 40.966553 200"})
     End Sub
 
     <Fact>
