@@ -114,6 +114,28 @@ Public Class EjesTests
         ComprobarEje("ISPOL", ".ali", {"# eje de prueba", "0",
                                        "1 100.000 1000.000 2000.000 0 0 40.966553 0",
                                        "2 50.000 1060.000 2080.000 0 0 40.966553 200"})
+        ' INROADS: XML con sangrías fijas, direcciones en radianes
+        ComprobarEje("INROADS", ".xml", {"<?xml version=""1.0""?>", "<InRoads>", "  <GeometryProject>", "    <HorizontalAlignment name=""Eje"">",
+            "      <HorizontalElements>",
+            "        <HorizontalLine length=""100"" direction=""0.6435011"">",
+            "          <Start style=""a"" northing=""2000"" easting=""1000"">",
+            "            <station internalStation=""0"" />",
+            "          </Start>",
+            "          <End style=""a"" northing=""2080"" easting=""1060"">",
+            "            <station internalStation=""100"" />",
+            "          </End>",
+            "        </HorizontalLine>",
+            "        <HorizontalCircle rotationDirection=""cw"" radius=""200"" length=""50"" tangentialDirectionStart=""0.6435011"" tangentialDirectionEnd=""0.8935011"">",
+            "          <Start style=""a"" northing=""2080"" easting=""1060"">",
+            "            <station internalStation=""100"" />",
+            "          </Start>",
+            "          <Center style=""a"" northing=""1960"" easting=""1220"" />",
+            "          <End style=""a"" northing=""2115.854"" easting=""1094.663"">",
+            "            <station internalStation=""150"" />",
+            "          </End>",
+            "        </HorizontalCircle>",
+            "      </HorizontalElements>",
+            "    </HorizontalAlignment>", "  </GeometryProject>", "</InRoads>"})
     End Sub
 
     <Fact>
