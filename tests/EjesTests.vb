@@ -136,6 +136,18 @@ Public Class EjesTests
             "        </HorizontalCircle>",
             "      </HorizontalElements>",
             "    </HorizontalAlignment>", "  </GeometryProject>", "</InRoads>"})
+        ' TRIMBLE ROADS (RXL): acimutes en grados sexagesimales decimales
+        ComprobarEje("TRIMBLE ROADS (RXL)", ".rxl", {"<?xml version=""1.0""?>", "<TrimbleRoad>", "<HorizontalAlignment>",
+            "<Straight>", "<StartStation>0</StartStation>", "<StartAzimuth>36.869898</StartAzimuth>",
+            "<StartCoordinate>", "<North>2000</North>", "<East>1000</East>", "</StartCoordinate>",
+            "<Length>100</Length>", "<EndStation>100</EndStation>", "<EndAzimuth>36.869898</EndAzimuth>",
+            "<EndCoordinate>", "<North>2080</North>", "<East>1060</East>", "</EndCoordinate>", "</Straight>",
+            "<Arc>", "<StartStation>100</StartStation>", "<StartAzimuth>36.869898</StartAzimuth>",
+            "<StartCoordinate>", "<North>2080</North>", "<East>1060</East>", "</StartCoordinate>",
+            "<Direction>Right</Direction>", "<Length>50</Length>", "<Radius>200</Radius>",
+            "<EndStation>150</EndStation>", "<EndAzimuth>51.193842</EndAzimuth>",
+            "<EndCoordinate>", "<North>2115.854</North>", "<East>1094.663</East>", "</EndCoordinate>", "</Arc>",
+            "</HorizontalAlignment>", "</TrimbleRoad>"})
     End Sub
 
     <Fact>
