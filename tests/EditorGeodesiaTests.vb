@@ -21,26 +21,7 @@ Public Class EditorGeodesiaTests
                                              Todos(d).OfType(Of TextBox).First().Text = "Pruebalandia"
                                              CType(d, FormSelec_1).Button_Aceptar.PerformClick()
                                          ElseIf TypeOf d Is FormEditCalGeo Then
-                                             Dim ed As FormEditCalGeo = d
-                                             Elegir(ed.ComboProyec, "Transversal Mercator")
-                                             Elegir(ed.comboElipL, "WGS84")
-                                             ed.textZona.Text = "Z30"
-                                             ed.textLonCentral.Text = "3"
-                                             Elegir(ed.comboLongitud, "W")
-                                             ed.textLadCentral.Text = "0"
-                                             Elegir(ed.comboHemisferio, "N")
-                                             Elegir(ed.comboLocalizacion, "N")
-                                             ed.textFalsoE.Text = "500000"
-                                             ed.textFalsoN.Text = "0"
-                                             ed.textFacEscala.Text = "0.9996"
-                                             Elegir(ed.comboLonPos, "E")
-                                             Elegir(ed.comboLadPos, "N")
-                                             ed.comboMetodo.SelectedIndex = 0
-                                             ed.textDatum.Text = "WGS84"
-                                             For Each t As TextBox In {ed.textXde, ed.textYde, ed.textZde, ed.textXa, ed.textYa, ed.textZa}
-                                                 t.Text = "0"
-                                             Next
-                                             ed.Button_Guardar.PerformClick()
+                                             RellenarTM(d)
                                          Else
                                              Contestar(d)
                                          End If
@@ -61,6 +42,84 @@ Public Class EditorGeodesiaTests
             cargar_tabla()
             ReponerIni()
             oProyecto.CargarGeodesia()
+        End Try
+    End Sub
+
+    ' fila Transversal Mercator del huso 30 en WGS84, y Guardar
+    Private Sub RellenarTM(d As Form)
+                                             Dim ed As FormEditCalGeo = d
+                                             Elegir(ed.ComboProyec, "Transversal Mercator")
+                                             Elegir(ed.comboElipL, "WGS84")
+                                             ed.textZona.Text = "Z30"
+                                             ed.textLonCentral.Text = "3"
+                                             Elegir(ed.comboLongitud, "W")
+                                             ed.textLadCentral.Text = "0"
+                                             Elegir(ed.comboHemisferio, "N")
+                                             Elegir(ed.comboLocalizacion, "N")
+                                             ed.textFalsoE.Text = "500000"
+                                             ed.textFalsoN.Text = "0"
+                                             ed.textFacEscala.Text = "0.9996"
+                                             Elegir(ed.comboLonPos, "E")
+                                             Elegir(ed.comboLadPos, "N")
+                                             ed.comboMetodo.SelectedIndex = 0
+                                             ed.textDatum.Text = "WGS84"
+                                             For Each t As TextBox In {ed.textXde, ed.textYde, ed.textZde, ed.textXa, ed.textYa, ed.textZa}
+                                                 t.Text = "0"
+                                             Next
+                                             ed.Button_Guardar.PerformClick()
+    End Sub
+
+    <Fact>
+    Sub Fila_de_usuario_editada_pide_el_nuevo_datum()
+        Dim f As Form1 = Principal()
+        Dim vez As Integer = 0, rotulo As String = "", datumEditable As Boolean = True
+        Dim reloj As Timer = Vigilar(Sub(d)
+                                         If TypeOf d Is Form_configGeodesia Then
+                                             Dim g As Form_configGeodesia = d
+                                             vez += 1
+                                             If vez = 1 Then
+                                                 g.Button_NuevoPais.PerformClick()
+                                                 g.ComboPais.SelectedItem = "Editolandia"
+                                                 g.EditProyec.PerformClick()
+                                             End If
+                                             g.Button_Cancelar.PerformClick()
+                                         ElseIf TypeOf d Is FormSelec_1 Then
+                                             Todos(d).OfType(Of TextBox).First().Text = "Editolandia"
+                                             CType(d, FormSelec_1).Button_Aceptar.PerformClick()
+                                         ElseIf TypeOf d Is FormEditCalGeo AndAlso TipoUso = "creandopais" Then
+                                             RellenarTM(d)
+                                         ElseIf TypeOf d Is FormEditCalGeo Then
+                                             Dim ed As FormEditCalGeo = d
+                                             ed.textFalsoE.Text = "400000"
+                                             ed.Button_Guardar.PerformClick()
+                                         ElseIf TypeOf d Is FormcambioZonaDatum Then
+                                             Dim c As FormcambioZonaDatum = d
+                                             rotulo = c.labRotulo.Text
+                                             datumEditable = Not c.textDatum.ReadOnly
+                                             c.textZona.Text = "Z30 bis"
+                                             c.Button_Aceptar.PerformClick()
+                                         Else
+                                             Contestar(d)
+                                         End If
+                                     End Sub)
+        Try
+            f.ToolconfigGeodesia.PerformClick()
+        Finally
+            Parar(reloj)
+        End Try
+        Try
+            ' cambió un parámetro de la zona: se pide solo el nombre de la zona
+            Assert.Equal(leeretiqueta("edit_CalGeo", "frase13"), rotulo)
+            Assert.False(datumEditable)
+            Dim filas As New List(Of String)
+            For i As Integer = totmattablaori + 1 To totmattabla
+                filas.Add(mattabla(i, 1) & "|" & mattabla(i, 5) & "/" & mattabla(i, 18) & "|" & mattabla(i, 11))
+            Next
+            Assert.Contains("Editolandia|Z30/WGS84|500000", filas)
+            Assert.Contains("Editolandia|Z30 bis/WGS84|400000", filas)
+        Finally
+            Borrar("Geodesica2.tab")
+            cargar_tabla()
         End Try
     End Sub
 
