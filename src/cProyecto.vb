@@ -538,22 +538,13 @@ Public Class cProyecto
     'carga la configuracion 
     Sub CargarConfiguracion()
 
-        Dim iii As Integer
         Dim iFinArray As Integer
-        Dim iFinPaises As Integer
         Dim Err_p_Hyst As String
         Dim strPrompt As String
         Dim resultadoBuscar As Integer
         Dim Titulo1Error As String
         Dim Titulo1Aviso As String
         Dim msgAviso As String
-        Dim fich_elipsoides As String
-        Dim Pais1 As String
-        Dim Proyeccion1 As String
-        Dim Datum1 As String
-        Dim Datum2 As String
-        Dim Valor As Double
-        Dim hemi1 As String
 
         ' Scratch buffer handed to the DXF loader. Both drawings reuse the same buffer.
         Dim adim(2000) As String

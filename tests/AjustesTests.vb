@@ -135,16 +135,10 @@ Public Class AjustesTests
             Assert.Equal("Proa", ini.IniGet(fichero, "PC_1", "nombre", ""))
             Assert.Equal("20.000", ini.IniGet(fichero, "PC_1", "offsetY", ""))
             ' en la reproducción el punto se lista en gridPC
-            Dim log As String = Path.Combine(Path.GetTempPath(), "pc_" & Guid.NewGuid.ToString & ".log")
-            EscribirLog(log, 1)
-            oProyecto.Simulacion_Activada = True
-            oSimula = New cSimula
-            oSimula.Importar(log)
+            Dim log As String = Reproducir(1)
             f.Toolconectar.PerformClick()
             Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
-            f.Toolconectar.PerformClick()
-            oProyecto.Simulacion_Activada = False
-            File.Delete(log)
+            TerminarReproduccion(f, log)
             Dim tabla As DataTable = Campo(f, "tablaPC")
             Assert.Equal("Proa", tabla.Rows(0)(0))
             Assert.NotEqual("", CStr(tabla.Rows(0)(1)))

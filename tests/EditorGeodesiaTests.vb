@@ -47,26 +47,26 @@ Public Class EditorGeodesiaTests
 
     ' fila Transversal Mercator del huso 30 en WGS84, y Guardar
     Private Sub RellenarTM(d As Form)
-                                             Dim ed As FormEditCalGeo = d
-                                             Elegir(ed.ComboProyec, "Transversal Mercator")
-                                             Elegir(ed.comboElipL, "WGS84")
-                                             ed.textZona.Text = "Z30"
-                                             ed.textLonCentral.Text = "3"
-                                             Elegir(ed.comboLongitud, "W")
-                                             ed.textLadCentral.Text = "0"
-                                             Elegir(ed.comboHemisferio, "N")
-                                             Elegir(ed.comboLocalizacion, "N")
-                                             ed.textFalsoE.Text = "500000"
-                                             ed.textFalsoN.Text = "0"
-                                             ed.textFacEscala.Text = "0.9996"
-                                             Elegir(ed.comboLonPos, "E")
-                                             Elegir(ed.comboLadPos, "N")
-                                             ed.comboMetodo.SelectedIndex = 0
-                                             ed.textDatum.Text = "WGS84"
-                                             For Each t As TextBox In {ed.textXde, ed.textYde, ed.textZde, ed.textXa, ed.textYa, ed.textZa}
-                                                 t.Text = "0"
-                                             Next
-                                             ed.Button_Guardar.PerformClick()
+        Dim ed As FormEditCalGeo = d
+        Elegir(ed.ComboProyec, "Transversal Mercator")
+        Elegir(ed.comboElipL, "WGS84")
+        ed.textZona.Text = "Z30"
+        ed.textLonCentral.Text = "3"
+        Elegir(ed.comboLongitud, "W")
+        ed.textLadCentral.Text = "0"
+        Elegir(ed.comboHemisferio, "N")
+        Elegir(ed.comboLocalizacion, "N")
+        ed.textFalsoE.Text = "500000"
+        ed.textFalsoN.Text = "0"
+        ed.textFacEscala.Text = "0.9996"
+        Elegir(ed.comboLonPos, "E")
+        Elegir(ed.comboLadPos, "N")
+        ed.comboMetodo.SelectedIndex = 0
+        ed.textDatum.Text = "WGS84"
+        For Each t As TextBox In {ed.textXde, ed.textYde, ed.textZde, ed.textXa, ed.textYa, ed.textZa}
+            t.Text = "0"
+        Next
+        ed.Button_Guardar.PerformClick()
     End Sub
 
     <Fact>

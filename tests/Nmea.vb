@@ -54,4 +54,22 @@ Module Nmea
         File.WriteAllLines(fichero, l)
     End Sub
 
+    ' prepara la reproducción de un LOG de prueba, como Ficheros con "reproducir" marcado
+    Public Function Reproducir(registros As Integer) As String
+        Dim log As String = Path.Combine(Path.GetTempPath(), "sim_" & Guid.NewGuid.ToString & ".log")
+        EscribirLog(log, registros)
+        oProyecto.Simulacion_Activada = True
+        oSimula = New cSimula
+        oSimula.Importar(log)
+        SimulacionContador = 1
+        Return log
+    End Function
+
+    ' desconecta si sigue conectado y quita la reproducción
+    Public Sub TerminarReproduccion(f As Form1, log As String)
+        If f.Timer1.Enabled Then f.Toolconectar.PerformClick()
+        oProyecto.Simulacion_Activada = False
+        File.Delete(log)
+    End Sub
+
 End Module

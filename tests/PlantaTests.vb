@@ -84,12 +84,7 @@ Public Class PlantaTests
     <Fact>
     Sub Perfil_se_refresca_en_la_reproduccion()
         Dim f As Form1 = Principal()
-        Dim log As String = Path.Combine(Path.GetTempPath(), "perfil_" & Guid.NewGuid.ToString & ".log")
-        EscribirLog(log, 1)
-        oProyecto.Simulacion_Activada = True
-        oSimula = New cSimula
-        oSimula.Importar(log)
-        SimulacionContador = 1
+        Dim log As String = Reproducir(1)
         Try
             f.ToolVerPerfil.PerformClick()
             Dim vista As Form_vistaPerfil = Campo(f, "formVista")
@@ -100,10 +95,8 @@ Public Class PlantaTests
             Assert.Equal(oCajon.ListaPuntos(5).Z_utm, CDbl(Campo(vista, "Zv1inf")))
             Assert.Equal(oProyecto.referen_CotaFondo, CDbl(Campo(vista, "cotafondo")))
         Finally
-            f.Toolconectar.PerformClick()
+            TerminarReproduccion(f, log)
             f.ToolVerPerfil.PerformClick()
-            oProyecto.Simulacion_Activada = False
-            File.Delete(log)
         End Try
     End Sub
 

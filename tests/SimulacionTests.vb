@@ -21,12 +21,7 @@ Public Class SimulacionTests
     <Fact>
     Sub La_reproduccion_mueve_los_receptores_y_el_cajon()
         Dim f As Form1 = Principal()
-        Dim log As String = Path.Combine(Path.GetTempPath(), "sim_" & Guid.NewGuid.ToString & ".log")
-        EscribirLog(log, 3)
-        oProyecto.Simulacion_Activada = True
-        oSimula = New cSimula
-        oSimula.Importar(log)
-        SimulacionContador = 1
+        Dim log As String = Reproducir(3)
         Try
             f.Toolconectar.PerformClick()
             Assert.True(f.Timer1.Enabled)
@@ -43,9 +38,7 @@ Public Class SimulacionTests
             ' el registro siguiente está un metro más al norte
             Assert.Equal(1, oCajon.ListaPuntos(9).Y_utm - norte1, 1)
         Finally
-            f.Toolconectar.PerformClick()
-            oProyecto.Simulacion_Activada = False
-            File.Delete(log)
+            TerminarReproduccion(f, log)
         End Try
         Assert.False(f.Timer1.Enabled)
         Assert.Equal("--  ", f.tlp3_valEstado.Text)
@@ -58,13 +51,8 @@ Public Class GrabacionTests
     <Fact>
     Sub Un_log_grabado_durante_la_reproduccion_se_reproduce_igual()
         Dim f As Form1 = Principal()
-        Dim log As String = Path.Combine(Path.GetTempPath(), "sim_" & Guid.NewGuid.ToString & ".log")
         Dim grabado As String = Path.Combine(Path.GetTempPath(), "grab_" & Guid.NewGuid.ToString & ".log")
-        EscribirLog(log, 2)
-        oProyecto.Simulacion_Activada = True
-        oSimula = New cSimula
-        oSimula.Importar(log)
-        SimulacionContador = 1
+        Dim log As String = Reproducir(2)
         Try
             f.Toolconectar.PerformClick()
             AlAbrirse(Sub(d) ElegirFichero(d, grabado))
@@ -75,8 +63,7 @@ Public Class GrabacionTests
             f.ToolStripGuardarFicheroLOG.PerformClick()
             Assert.False(oProyecto.grabar)
         Finally
-            If f.Timer1.Enabled Then f.Toolconectar.PerformClick()
-            oProyecto.Simulacion_Activada = False
+            TerminarReproduccion(f, log)
         End Try
         Dim s As New cSimula
         s.Importar(grabado)
@@ -86,7 +73,6 @@ Public Class GrabacionTests
             Assert.Equal(oSimula.Lista(i).GPS3_NMEA, s.Lista(i).GPS3_NMEA)
         Next
         Assert.Contains(File.ReadAllLines(grabado), Function(l) l.Contains(",DATA,VTX1_SUP,"))
-        File.Delete(log)
         File.Delete(grabado)
     End Sub
 

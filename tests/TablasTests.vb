@@ -5,12 +5,7 @@ Public Class TablasTests
     ' reproduce un registro con la tabla completa abierta y exporta en el formato dado
     Private Function Exportar(formato As Integer, fichero As String) As Form_verticesXYZ
         Dim f As Form1 = Principal()
-        Dim log As String = Path.Combine(Path.GetTempPath(), "tab_" & Guid.NewGuid.ToString & ".log")
-        EscribirLog(log, 1)
-        oProyecto.Simulacion_Activada = True
-        oSimula = New cSimula
-        oSimula.Importar(log)
-        SimulacionContador = 1
+        Dim log As String = Reproducir(1)
         f.ToolStripVisualizarTablaDeDatosCompleta.PerformClick()
         Dim tablas As Form_verticesXYZ = Colocación_Bloques_1.My.MyProject.Forms.Form_verticesXYZ
         Try
@@ -25,9 +20,7 @@ Public Class TablasTests
                 Parar(reloj)
             End Try
         Finally
-            f.Toolconectar.PerformClick()
-            oProyecto.Simulacion_Activada = False
-            File.Delete(log)
+            TerminarReproduccion(f, log)
         End Try
         Return tablas
     End Function
