@@ -22,6 +22,23 @@ Public Class ArranqueTests
         Assert.DoesNotContain("Decimales", File.ReadAllText(ini))
         f.Show()
         ReponerIni()
+        ' conectado (reproduciendo), Salir pregunta antes; con No sigue abierto
+        Dim log As String = Reproducir(1)
+        Dim pregunta As String = Nothing
+        Try
+            f.Toolconectar.PerformClick()
+            AlAbrirse(Sub(d)
+                          pregunta = d.Text
+                          Pulsar(d, "No")
+                      End Sub)
+            Dim e2 As New FormClosingEventArgs(CloseReason.UserClosing, False)
+            Llamar(f, "Form1_FormClosing", f, e2)
+            Assert.Equal(leeretiqueta("Form1", "frase0"), pregunta)
+            Assert.True(e2.Cancel)
+            Assert.True(f.Timer1.Enabled)
+        Finally
+            TerminarReproduccion(f, log)
+        End Try
     End Sub
 
     <Fact>
