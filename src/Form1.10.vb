@@ -291,8 +291,9 @@ Partial Public Class Form1
                     Next
                 End If
 
-                ' tablaG row 0 is oEquipo, row 1 oEquipo2 and row 2 oEquipo3. Form_verticesXYZ.gridGPS is indexed
-                ' column first, so Form_verticesXYZ.gridGPS(c, r) colours column c of row r, here columns 1 to 5.
+                ' tablaG row 0 is oEquipo, row 1 oEquipo2 and row 2 oEquipo3. The tables window's
+                ' gridGPS is indexed column first, so gridGPS(c, r) colours column c of row r, here
+                ' columns 1 to 5.
                 If oEquipo.Estado = 0 Then
                     tablaG.Rows(0)(1) = "- - -"
                     Form_verticesXYZ.gridGPS(0 + 1, 0).Style.BackColor = Color.Pink

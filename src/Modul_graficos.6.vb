@@ -293,7 +293,7 @@ Partial Module Modul_graficos
         For Nfondo = 0 To alist.Count - 1
             oReg = CType(alist(Nfondo), regisfondo)
             tipo0 = oReg.ftipo
-            If tipo0 = "1" Then
+            If tipo0 = "recta" Then
                 xmindxf0 = oReg.fx1
                 ymindxf0 = oReg.fy1
                 xmaxdxf0 = oReg.fx2
@@ -437,7 +437,7 @@ Partial Module Modul_graficos
                 zext1 = oReg.fz1
                 xext2 = oReg.fx2 : yext2 = oReg.fy2
                 zext2 = oReg.fz2
-                If tipo0 = "1" Then
+                If tipo0 = "recta" Then
                     distancia = Math.Sqrt(((coordenadax - xext1) ^ 2 + (coordenaday - yext1) ^ 2))
                     If distancia < distancia2 Then
                         distancia2 = distancia
@@ -464,7 +464,7 @@ Partial Module Modul_graficos
                 zext1 = oReg.fz1
                 xext2 = oReg.fx2 : yext2 = oReg.fy2
                 zext2 = oReg.fz2
-                If tipo0 = "1" Then
+                If tipo0 = "recta" Then
                     distancia = Math.Sqrt(((coordenadax - xext1) ^ 2 + (coordenaday - yext1) ^ 2))
                     If distancia < distancia2 Then
                         distancia2 = distancia

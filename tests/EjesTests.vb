@@ -155,7 +155,7 @@ Public Class EjesTests
         Dim dxf As String = Path.Combine(Path.GetTempPath(), "fondo" & Guid.NewGuid.ToString("N") & ".dxf")
         Dim fondeado As String = Path.Combine(Path.GetTempPath(), "fondeado" & Guid.NewGuid.ToString("N") & ".txt")
         File.WriteAllLines(dxf, {"0", "SECTION", "2", "ENTITIES",
-                                 "0", "LINE", "8", "MUELLE", "10", "0", "20", "0", "11", "100", "21", "50",
+                                 "0", "LINE", "8", "MUELLE", "10", "0", "20", "0", "11", "250", "21", "50",
                                  "0", "LWPOLYLINE", "8", "MUELLE", "90", "3", "70", "0", "10", "0", "20", "10", "10", "20", "20", "10", "10", "40", "20", "30",
                                  "0", "TEXT", "8", "TEXTOS", "10", "5", "20", "5", "40", "2", "1", "Dique",
                                  "0", "CIRCLE", "8", "MUELLE", "10", "200", "20", "300", "40", "7.5",
@@ -175,6 +175,7 @@ Public Class EjesTests
             Dim circulo As regisfondo = alist1.Cast(Of regisfondo).Single(Function(r) Trim(r.ftipo) = "circulo")
             Assert.Equal(7.5, circulo.fx2)
             Assert.Equal(300, ymaxDXF1, 3)
+            Assert.Equal(250, xmaxDXF1, 3)
             Assert.True(cajonfondeadocargado)
             Assert.Equal(4475020.0, CDbl(oCajon.mat_Vfonde(2, 2)))
             Assert.True(Principal().tlp5checkCajonFondeado.Enabled)
