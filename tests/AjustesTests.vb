@@ -6,39 +6,23 @@ Public Class AjustesTests
         Return ini.IniGet(oProyecto.archivoini, seccion, clave, "")
     End Function
 
-    ' abre el diálogo desde el botón de Form1 y lo maneja; los mensajes se contestan
-    Private Sub Dialogo(boton As ToolStripItem, manejador As Action(Of Form))
-        Dim reloj As Timer = Vigilar(Sub(d)
-                                         If TypeOf d Is FormMsgBox Or d.GetType().Name = "MessageBoxForm" Then
-                                             Contestar(d)
-                                         Else
-                                             manejador(d)
-                                         End If
-                                     End Sub)
-        Try
-            boton.PerformClick()
-        Finally
-            Parar(reloj)
-        End Try
-    End Sub
-
     <Fact>
     Sub Comunicaciones_rechaza_una_IP_mala_y_guarda_la_buena()
         Dim f As Form1 = Principal()
         Dim rosa As Boolean, abiertoTrasError As Boolean
         Try
-            Dialogo(f.ToolconfigComunicaciones, Sub(d)
-                                                    Dim c As Form_configComunicaciones = d
-                                                    c.txtGPS2_IP.Text = "127.0.0.300"
-                                                    Llamar(c, "txtGPS2_IP_LostFocus", c.txtGPS2_IP, EventArgs.Empty)
-                                                    rosa = (c.txtGPS2_IP.BackColor = Color.LightPink)
-                                                    c.Button_Aceptar.PerformClick()
-                                                    abiertoTrasError = c.Visible
-                                                    c.txtGPS2_IP.Text = "127.0.0.2"
-                                                    Llamar(c, "txtGPS2_IP_LostFocus", c.txtGPS2_IP, EventArgs.Empty)
-                                                    c.txtGPS2_Puerto.Text = "6000"
-                                                    c.Button_Aceptar.PerformClick()
-                                                End Sub)
+            Abrir(f.ToolconfigComunicaciones, Sub(d)
+                Dim c As Form_configComunicaciones = d
+                c.txtGPS2_IP.Text = "127.0.0.300"
+                Llamar(c, "txtGPS2_IP_LostFocus", c.txtGPS2_IP, EventArgs.Empty)
+                rosa = (c.txtGPS2_IP.BackColor = Color.LightPink)
+                c.Button_Aceptar.PerformClick()
+                abiertoTrasError = c.Visible
+                c.txtGPS2_IP.Text = "127.0.0.2"
+                Llamar(c, "txtGPS2_IP_LostFocus", c.txtGPS2_IP, EventArgs.Empty)
+                c.txtGPS2_Puerto.Text = "6000"
+                c.Button_Aceptar.PerformClick()
+            End Sub)
             Assert.True(rosa)
             Assert.True(abiertoTrasError)
             Assert.Equal("127.0.0.2", Valor("Config", "IP_GPS2"))
@@ -53,21 +37,21 @@ Public Class AjustesTests
     Sub Visualizacion_aplica_y_guarda_decimales_y_colores()
         Dim f As Form1 = Principal()
         Try
-            Dialogo(f.ToolconfigGraficos, Sub(d)
-                                              Dim g As Form_configGraficos = d
-                                              g.comboDecimales.SelectedIndex = 1
-                                              g.colfondo.BackColor = Color.Navy
-                                              g.Button_Aceptar.PerformClick()
-                                          End Sub)
+            Abrir(f.ToolconfigGraficos, Sub(d)
+                Dim g As Form_configGraficos = d
+                g.comboDecimales.SelectedIndex = 1
+                g.colfondo.BackColor = Color.Navy
+                g.Button_Aceptar.PerformClick()
+            End Sub)
             Assert.Equal("2", Valor("Config", "Decimales"))
             Assert.Equal(Color.Navy.ToArgb, oProyecto.color_fondo)
             Assert.Equal(Color.Navy.ToArgb, f.ventaplan.BackColor.ToArgb)
             ' y no se guarda con Cancelar
-            Dialogo(f.ToolconfigGraficos, Sub(d)
-                                              Dim g As Form_configGraficos = d
-                                              g.comboDecimales.SelectedIndex = 0
-                                              g.Button_Cancelar.PerformClick()
-                                          End Sub)
+            Abrir(f.ToolconfigGraficos, Sub(d)
+                Dim g As Form_configGraficos = d
+                g.comboDecimales.SelectedIndex = 0
+                g.Button_Cancelar.PerformClick()
+            End Sub)
             Assert.Equal("2", Valor("Config", "Decimales"))
         Finally
             ReponerIni()
@@ -79,15 +63,15 @@ Public Class AjustesTests
         Dim f As Form1 = Principal()
         Dim abierto As Boolean
         Try
-            Dialogo(f.ToolconfigCajon, Sub(d)
-                                           Dim c As Form_configCajon = d
-                                           c.comboBgps.SelectedIndex = c.comboAgps.SelectedIndex
-                                           c.Button_Aceptar.PerformClick()
-                                           abierto = c.Visible
-                                           c.comboBgps.SelectedIndex = 2
-                                           c.txtLargoCajon.Text = "30"
-                                           c.Button_Aceptar.PerformClick()
-                                       End Sub)
+            Abrir(f.ToolconfigCajon, Sub(d)
+                Dim c As Form_configCajon = d
+                c.comboBgps.SelectedIndex = c.comboAgps.SelectedIndex
+                c.Button_Aceptar.PerformClick()
+                abierto = c.Visible
+                c.comboBgps.SelectedIndex = 2
+                c.txtLargoCajon.Text = "30"
+                c.Button_Aceptar.PerformClick()
+            End Sub)
             Assert.True(abierto)
             Assert.Equal("30", Valor("Cajon", "cajon_Largo"))
             Assert.Equal(30, oCajon.ListaPuntos(2).Y_local)
@@ -101,12 +85,12 @@ Public Class AjustesTests
     Sub Referencias_guarda_cota_y_PK()
         Dim f As Form1 = Principal()
         Try
-            Dialogo(f.ToolconfigReferencias, Sub(d)
-                                                 Dim r As Form_configReferencias = d
-                                                 r.txtCotaFondo.Text = "-12.5"
-                                                 r.txtPKdestino.Text = "40"
-                                                 r.Button_Aceptar.PerformClick()
-                                             End Sub)
+            Abrir(f.ToolconfigReferencias, Sub(d)
+                Dim r As Form_configReferencias = d
+                r.txtCotaFondo.Text = "-12.5"
+                r.txtPKdestino.Text = "40"
+                r.Button_Aceptar.PerformClick()
+            End Sub)
             Assert.Equal(-12.5, oProyecto.referen_CotaFondo)
             Assert.Equal("-12.5", Valor("Referencias", "referen_CotaFondo"))
             Assert.Equal("40", Valor("Referencias", "referen_PKdestino"))
@@ -120,17 +104,17 @@ Public Class AjustesTests
         Dim f As Form1 = Principal()
         Dim fichero As String = Path.Combine(Carpeta, "PuntosControl.ini")
         Try
-            Dialogo(f.Toolpilotes, Sub(d)
-                                       Dim p As Form_PuntosControl = d
-                                       p.Button_Nuevo.PerformClick()
-                                       p.txtNom.Text = "Proa"
-                                       p.CheckSelecVer.Checked = True
-                                       p.txtoffX.Text = "5"
-                                       p.txtoffY.Text = "20"
-                                       p.txtoffZ.Text = "0"
-                                       p.Button_OK.PerformClick()
-                                       p.Button_Guardar.PerformClick()
-                                   End Sub)
+            Abrir(f.Toolpilotes, Sub(d)
+                Dim p As Form_PuntosControl = d
+                p.Button_Nuevo.PerformClick()
+                p.txtNom.Text = "Proa"
+                p.CheckSelecVer.Checked = True
+                p.txtoffX.Text = "5"
+                p.txtoffY.Text = "20"
+                p.txtoffZ.Text = "0"
+                p.Button_OK.PerformClick()
+                p.Button_Guardar.PerformClick()
+            End Sub)
             Assert.Equal("1", ini.IniGet(fichero, "General", "total", ""))
             Assert.Equal("Proa", ini.IniGet(fichero, "PC_1", "nombre", ""))
             Assert.Equal("20.000", ini.IniGet(fichero, "PC_1", "offsetY", ""))
@@ -156,17 +140,17 @@ Public Class AjustesTests
         Dim ajena As String = Path.Combine(Path.GetTempPath(), "ajena" & Guid.NewGuid.ToString("N") & ".cfg")
         Try
             oProyecto.referen_CotaFondo = -20
-            Dialogo(f.ExportarConfiguraciónToolStripMenuItem, Sub(d) ElegirFichero(d, cfg))
+            Abrir(f.ExportarConfiguraciónToolStripMenuItem, Sub(d) ElegirFichero(d, cfg))
             Assert.True(File.Exists(cfg))
             Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(cfg), "Pcontrol_" & Path.GetFileNameWithoutExtension(cfg) & ".cfg")))
             ReponerIni()
             Assert.Equal(-15, oProyecto.referen_CotaFondo)
-            Dialogo(f.ImportarConfiguraciónToolStripMenuItem, Sub(d) ElegirFichero(d, cfg))
+            Abrir(f.ImportarConfiguraciónToolStripMenuItem, Sub(d) ElegirFichero(d, cfg))
             Assert.Equal(-20, oProyecto.referen_CotaFondo)
             Assert.Equal("-20", Valor("Referencias", "referen_CotaFondo"))
             ' un .cfg de otro programa no se importa
             File.WriteAllText(ajena, "[Config]" & vbCrLf & "programa=Otro" & vbCrLf & "[Referencias]" & vbCrLf & "referen_CotaFondo=-99" & vbCrLf)
-            Dialogo(f.ImportarConfiguraciónToolStripMenuItem, Sub(d) ElegirFichero(d, ajena))
+            Abrir(f.ImportarConfiguraciónToolStripMenuItem, Sub(d) ElegirFichero(d, ajena))
             Assert.Equal(-20, oProyecto.referen_CotaFondo)
         Finally
             ReponerIni()

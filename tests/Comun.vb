@@ -102,8 +102,13 @@ Module Programa
         Return reloj
     End Function
 
+    ' texto del último mensaje contestado
+    Public UltimoMensaje As String = ""
+
     ' contesta que sí a un mensaje (FormMsgBox o MsgBox)
     Public Sub Contestar(d As Form)
+        Dim texto = d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If texto IsNot Nothing Then UltimoMensaje = CStr(texto.GetValue(d))
         If TypeOf d Is FormMsgBox Then
             CType(d, FormMsgBox).boton1.PerformClick()
         ElseIf Todos(d).Any(Function(c) c.Text = "Yes") Then
@@ -118,6 +123,22 @@ Module Programa
     Public Sub Parar(reloj As Timer)
         reloj.Stop()
         Limpiar()
+    End Sub
+
+    ' pulsa un botón o menú de Form1 y maneja cada diálogo que se abra; los mensajes se contestan
+    Public Sub Abrir(boton As ToolStripItem, manejador As Action(Of Form))
+        Dim reloj As Timer = Vigilar(Sub(d)
+                                         If TypeOf d Is FormMsgBox Or d.GetType().Name = "MessageBoxForm" Then
+                                             Contestar(d)
+                                         Else
+                                             manejador(d)
+                                         End If
+                                     End Sub)
+        Try
+            boton.PerformClick()
+        Finally
+            Parar(reloj)
+        End Try
     End Sub
 
     ' elige el elemento de un combo; en los editables además se escribe (Mono no da TextChanged

@@ -8,29 +8,22 @@ Public Class EditorGeodesiaTests
     Sub Nuevo_pais_con_fila_TM_se_guarda_y_se_usa()
         Dim f As Form1 = Principal()
         Dim vecesGeodesia As Integer = 0
-        Dim reloj As Timer = Vigilar(Sub(d)
-                                         If TypeOf d Is Form_configGeodesia Then
-                                             Dim g As Form_configGeodesia = d
-                                             vecesGeodesia += 1
-                                             If vecesGeodesia = 1 Then
-                                                 g.Button_NuevoPais.PerformClick()
-                                                 Elegir(g.ComboPais, "Pruebalandia")
-                                                 g.Button_Aceptar.PerformClick()
-                                             End If
-                                         ElseIf TypeOf d Is FormSelec_1 Then
-                                             Todos(d).OfType(Of TextBox).First().Text = "Pruebalandia"
-                                             CType(d, FormSelec_1).Button_Aceptar.PerformClick()
-                                         ElseIf TypeOf d Is FormEditCalGeo Then
-                                             RellenarTM(d)
-                                         Else
-                                             Contestar(d)
-                                         End If
-                                     End Sub)
-        Try
-            f.ToolconfigGeodesia.PerformClick()
-        Finally
-            Parar(reloj)
-        End Try
+        Abrir(f.ToolconfigGeodesia, Sub(d)
+            If TypeOf d Is Form_configGeodesia Then
+                Dim g As Form_configGeodesia = d
+                vecesGeodesia += 1
+                If vecesGeodesia = 1 Then
+                    g.Button_NuevoPais.PerformClick()
+                    Elegir(g.ComboPais, "Pruebalandia")
+                    g.Button_Aceptar.PerformClick()
+                End If
+            ElseIf TypeOf d Is FormSelec_1 Then
+                Todos(d).OfType(Of TextBox).First().Text = "Pruebalandia"
+                CType(d, FormSelec_1).Button_Aceptar.PerformClick()
+            ElseIf TypeOf d Is FormEditCalGeo Then
+                RellenarTM(d)
+            End If
+        End Sub)
         Try
             Assert.Equal("Pruebalandia", oProyecto.geo_txtPais)
             Assert.Equal("Z30/WGS84", oProyecto.geo_txtDatum)
@@ -73,40 +66,33 @@ Public Class EditorGeodesiaTests
     Sub Fila_de_usuario_editada_pide_el_nuevo_datum()
         Dim f As Form1 = Principal()
         Dim vez As Integer = 0, rotulo As String = "", datumEditable As Boolean = True
-        Dim reloj As Timer = Vigilar(Sub(d)
-                                         If TypeOf d Is Form_configGeodesia Then
-                                             Dim g As Form_configGeodesia = d
-                                             vez += 1
-                                             If vez = 1 Then
-                                                 g.Button_NuevoPais.PerformClick()
-                                                 g.ComboPais.SelectedItem = "Editolandia"
-                                                 g.EditProyec.PerformClick()
-                                             End If
-                                             g.Button_Cancelar.PerformClick()
-                                         ElseIf TypeOf d Is FormSelec_1 Then
-                                             Todos(d).OfType(Of TextBox).First().Text = "Editolandia"
-                                             CType(d, FormSelec_1).Button_Aceptar.PerformClick()
-                                         ElseIf TypeOf d Is FormEditCalGeo AndAlso TipoUso = "creandopais" Then
-                                             RellenarTM(d)
-                                         ElseIf TypeOf d Is FormEditCalGeo Then
-                                             Dim ed As FormEditCalGeo = d
-                                             ed.textFalsoE.Text = "400000"
-                                             ed.Button_Guardar.PerformClick()
-                                         ElseIf TypeOf d Is FormcambioZonaDatum Then
-                                             Dim c As FormcambioZonaDatum = d
-                                             rotulo = c.labRotulo.Text
-                                             datumEditable = Not c.textDatum.ReadOnly
-                                             c.textZona.Text = "Z30 bis"
-                                             c.Button_Aceptar.PerformClick()
-                                         Else
-                                             Contestar(d)
-                                         End If
-                                     End Sub)
-        Try
-            f.ToolconfigGeodesia.PerformClick()
-        Finally
-            Parar(reloj)
-        End Try
+        Abrir(f.ToolconfigGeodesia, Sub(d)
+            If TypeOf d Is Form_configGeodesia Then
+                Dim g As Form_configGeodesia = d
+                vez += 1
+                If vez = 1 Then
+                    g.Button_NuevoPais.PerformClick()
+                    g.ComboPais.SelectedItem = "Editolandia"
+                    g.EditProyec.PerformClick()
+                End If
+                g.Button_Cancelar.PerformClick()
+            ElseIf TypeOf d Is FormSelec_1 Then
+                Todos(d).OfType(Of TextBox).First().Text = "Editolandia"
+                CType(d, FormSelec_1).Button_Aceptar.PerformClick()
+            ElseIf TypeOf d Is FormEditCalGeo AndAlso TipoUso = "creandopais" Then
+                RellenarTM(d)
+            ElseIf TypeOf d Is FormEditCalGeo Then
+                Dim ed As FormEditCalGeo = d
+                ed.textFalsoE.Text = "400000"
+                ed.Button_Guardar.PerformClick()
+            ElseIf TypeOf d Is FormcambioZonaDatum Then
+                Dim c As FormcambioZonaDatum = d
+                rotulo = c.labRotulo.Text
+                datumEditable = Not c.textDatum.ReadOnly
+                c.textZona.Text = "Z30 bis"
+                c.Button_Aceptar.PerformClick()
+            End If
+        End Sub)
         Try
             ' cambió un parámetro de la zona: se pide solo el nombre de la zona
             Assert.Equal(leeretiqueta("edit_CalGeo", "frase13"), rotulo)
@@ -127,24 +113,17 @@ Public Class EditorGeodesiaTests
     Sub Fila_del_programa_se_ve_sin_poder_guardar()
         Dim f As Form1 = Principal()
         Dim guardar As Boolean = True, zona As String = ""
-        Dim reloj As Timer = Vigilar(Sub(d)
-                                         If TypeOf d Is Form_configGeodesia Then
-                                             CType(d, Form_configGeodesia).EditProyec.PerformClick()
-                                             CType(d, Form_configGeodesia).Button_Cancelar.PerformClick()
-                                         ElseIf TypeOf d Is FormEditCalGeo Then
-                                             Dim ed As FormEditCalGeo = d
-                                             guardar = ed.Button_Guardar.Enabled
-                                             zona = ed.textZona.Text
-                                             ed.Button_Cancelar.PerformClick()
-                                         Else
-                                             Contestar(d)
-                                         End If
-                                     End Sub)
-        Try
-            f.ToolconfigGeodesia.PerformClick()
-        Finally
-            Parar(reloj)
-        End Try
+        Abrir(f.ToolconfigGeodesia, Sub(d)
+            If TypeOf d Is Form_configGeodesia Then
+                CType(d, Form_configGeodesia).EditProyec.PerformClick()
+                CType(d, Form_configGeodesia).Button_Cancelar.PerformClick()
+            ElseIf TypeOf d Is FormEditCalGeo Then
+                Dim ed As FormEditCalGeo = d
+                guardar = ed.Button_Guardar.Enabled
+                zona = ed.textZona.Text
+                ed.Button_Cancelar.PerformClick()
+            End If
+        End Sub)
         Assert.False(guardar)
         Assert.Equal("30 North", zona)
     End Sub
@@ -153,34 +132,30 @@ Public Class EditorGeodesiaTests
     Sub Elipsoide_de_usuario_se_añade_y_se_borra()
         Dim f As Form1 = Principal()
         Dim añadido As String = "", tras As Integer = -1
-        Dim reloj As Timer = Vigilar(Sub(d)
-                                         If TypeOf d Is Form_configGeodesia Then
-                                             CType(d, Form_configGeodesia).Button_NuevoPais.PerformClick()
-                                             CType(d, Form_configGeodesia).Button_Cancelar.PerformClick()
-                                         ElseIf TypeOf d Is FormSelec_1 Then
-                                             Todos(d).OfType(Of TextBox).First().Text = "Elipsolandia"
-                                             CType(d, FormSelec_1).Button_Aceptar.PerformClick()
-                                         ElseIf TypeOf d Is FormEditCalGeo Then
-                                             Dim ed As FormEditCalGeo = d
-                                             ed.menuElipAñadir.PerformClick()
-                                             añadido = ed.comboElipL.Text & "|" & ed.textAlocal.Text & "|" & ed.comboElipL.SelectedIndex
-                                             ed.menuElipEliminar.PerformClick()
-                                             tras = ed.comboElipL.Items.Count
-                                             ed.Button_Cancelar.PerformClick()
-                                         ElseIf TypeOf d Is FormAñadir_Elipso Then
-                                             Dim el As FormAñadir_Elipso = d
-                                             el.textNomElip.Text = "Clarke 1880"
-                                             el.textachatalocal.Text = "293.465"
-                                             el.textAlocal.Text = "6378249.145"
-                                             el.Button_Guardar.PerformClick()
-                                         Else
-                                             Contestar(d)
-                                         End If
-                                     End Sub)
         Try
-            f.ToolconfigGeodesia.PerformClick()
+            Abrir(f.ToolconfigGeodesia, Sub(d)
+                If TypeOf d Is Form_configGeodesia Then
+                    CType(d, Form_configGeodesia).Button_NuevoPais.PerformClick()
+                    CType(d, Form_configGeodesia).Button_Cancelar.PerformClick()
+                ElseIf TypeOf d Is FormSelec_1 Then
+                    Todos(d).OfType(Of TextBox).First().Text = "Elipsolandia"
+                    CType(d, FormSelec_1).Button_Aceptar.PerformClick()
+                ElseIf TypeOf d Is FormEditCalGeo Then
+                    Dim ed As FormEditCalGeo = d
+                    ed.menuElipAñadir.PerformClick()
+                    añadido = ed.comboElipL.Text & "|" & ed.textAlocal.Text & "|" & ed.comboElipL.SelectedIndex
+                    ed.menuElipEliminar.PerformClick()
+                    tras = ed.comboElipL.Items.Count
+                    ed.Button_Cancelar.PerformClick()
+                ElseIf TypeOf d Is FormAñadir_Elipso Then
+                    Dim el As FormAñadir_Elipso = d
+                    el.textNomElip.Text = "Clarke 1880"
+                    el.textachatalocal.Text = "293.465"
+                    el.textAlocal.Text = "6378249.145"
+                    el.Button_Guardar.PerformClick()
+                End If
+            End Sub)
         Finally
-            Parar(reloj)
             Borrar("Elipsoide2.tab")
             Borrar("Geodesica2.tab")
             cargar_tabla_elipsoides()

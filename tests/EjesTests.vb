@@ -2,14 +2,7 @@ Public Class EjesTests
 
     ' abre Ficheros desde Form1; manejador recibe cada diálogo
     Private Sub Ficheros(manejador As Action(Of Form))
-        Dim reloj As Timer = Vigilar(Sub(d)
-                                         If TypeOf d Is FormMsgBox Or d.GetType().Name = "MessageBoxForm" Then Contestar(d) Else manejador(d)
-                                     End Sub)
-        Try
-            Principal().ToolconfigArchivos.PerformClick()
-        Finally
-            Parar(reloj)
-        End Try
+        Abrir(Principal().ToolconfigArchivos, manejador)
     End Sub
 
     Private Sub Quitar()
