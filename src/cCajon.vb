@@ -805,6 +805,9 @@ Public Class cCajon
         ' las coordenadas geométricas, las obtenidas del proyecto señalando donde se coloca el GPS_1, hasta las obtenidas
         ' de mover el punto de referencia de la nuez al centro de fase del GPS.
         Dim i As Integer
+        ' Without antennas that span a plane (CalcularMatInicio False) there is no frame yet, and
+        ' the points keep their _trans values.
+        If Matriu_UVN_ori Is Nothing Then Exit Sub
         ' All nine points are converted here, including the centre, which Calcular_Cajon handles
         ' outside its vertex loop.
         For i = 1 To ListaPuntos.Count ' 9 en vez de 8
@@ -826,6 +829,7 @@ Public Class cCajon
     Public Sub CalculaPuntosControl3D_Inicio()
         Dim i As Integer
         Dim contador As Integer = 0
+        If Matriu_UVN_ori Is Nothing Then Exit Sub
 
         For i = 1 To ListaPuntosControl.Count
             If oCajon.ListaPuntosControl(i).activado = True Then

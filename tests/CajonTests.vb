@@ -43,6 +43,10 @@ Public Class CajonTests
         Principal()
         Dim c As cCajon = CajonDeSerie({1, 1, 0, 1, 1, 0, 9, 10, 0})
         Assert.False(c.CalcularMatInicio())
+        ' el arranque sigue (sin CaseCFG.ini todas las antenas están en 0): sin sistema no hay _trans
+        c.CalculaBloque3D_Inicio()
+        c.CalculaPuntosControl3D_Inicio()
+        Assert.Equal(0, c.ListaPuntos(3).X_trans)
         Dim b As cCajon = CajonDeSerie({1, 1, 0, 1, 19, 0, 9, 10, 0})
         b.CalcularMatInicio()
         b.CalculaBloque3D_Inicio()
