@@ -45,6 +45,27 @@ Public Class TablasTests
     End Sub
 
     <Fact>
+    Sub Formatos_de_texto_de_vertices_puntos_y_completo()
+        Dim titulos As New Dictionary(Of Integer, String()) From {
+            {2, {"frase5"}}, {3, {"frase5"}}, {4, {"frase4", "frase5", "frase18"}}, {5, {}}}
+        For Each formato As Integer In titulos.Keys
+            Dim fichero As String = Path.Combine(Path.GetTempPath(), "fmt" & formato & Guid.NewGuid.ToString("N") & ".txt")
+            Dim tablas As Form_verticesXYZ = Exportar(formato, fichero)
+            Try
+                Dim lineas() As String = File.ReadAllLines(fichero)
+                For Each titulo As String In titulos(formato)
+                    Assert.Contains(leeretiqueta("verticesXYZ", titulo), lineas)
+                Next
+                If formato = 5 Then Assert.Contains(lineas, Function(l) l.StartsWith("**      ZONE/DATUM:") AndAlso l.EndsWith(" 30 North/WGS84"))
+                If formato < 5 Then Assert.Contains(lineas, Function(l) l.Contains(Format(Val(CStr(tablas.gridVertices(1, 0).Value)), "0.000")))
+            Finally
+                tablas.Close()
+                File.Delete(fichero)
+            End Try
+        Next
+    End Sub
+
+    <Fact>
     Sub Informe_xlsx_lleva_los_valores_del_cajon()
         Dim fichero As String = Path.Combine(Path.GetTempPath(), "informe" & Guid.NewGuid.ToString("N") & ".xlsx")
         Dim tablas As Form_verticesXYZ = Exportar(6, fichero)
