@@ -65,6 +65,30 @@ Public Class PlantaTests
     End Sub
 
     <Fact>
+    Sub Capturar_ajusta_al_extremo_de_una_linea_del_fondo()
+        Dim f As Form1 = Principal()
+        Dim dxf As String = Path.Combine(Path.GetTempPath(), "captura" & Guid.NewGuid.ToString("N") & ".dxf")
+        File.WriteAllLines(dxf, {"0", "SECTION", "2", "ENTITIES", "0", "LINE", "8", "MUELLE", "10", "100", "20", "200", "11", "250", "21", "50", "0", "ENDSEC", "0", "EOF"})
+        Dim capas(100) As String, n As Integer
+        Try
+            cargar_fondoDXF_matcapas(dxf, alist1, n, capas)
+            oProyecto.fondo1_mostrar = "true"
+            f.ToolCaptura.PerformClick()
+            Assert.True(oMoviles.capturar)
+            ' un clic cerca del extremo (250, 50) se ajusta a él
+            Dim x, y As Double, tipo As String = "", indice As Integer, capturado As Boolean
+            rut_buscarextremo_puntos_trazofondo(249.6, 50.3, x, y, tipo, indice, capturado)
+            Assert.Equal(250, x)
+            Assert.Equal(50, y)
+            f.ToolCaptura.PerformClick()
+            Assert.False(oMoviles.capturar)
+        Finally
+            alist1.Clear()
+            File.Delete(dxf)
+        End Try
+    End Sub
+
+    <Fact>
     Sub Capas_y_tabla_de_datos()
         Dim f As Form1 = Principal()
         f.tlp5checkGrid.Checked = False
