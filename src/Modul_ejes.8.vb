@@ -174,8 +174,8 @@ Partial Module Modul_ejes
         Dim prolactual As Double
         Dim proxantes, proyantes, razantes, rcantes, paramantes As Double
         Dim proxdespues, proydespues, razdespues, rcdespues, paramdespues, pkdespues As Double
-        Dim proxdespues2, proydespues2, razdespues2, rcdespues2, paramdespues2, pkdespues2 As Double
-        Dim rcantes2, paramantes2 As Double
+        Dim proxdespues2, proydespues2, razdespues2, rcdespues2, pkdespues2 As Double
+        Dim rcantes2 As Double
         Dim proxfin, proyfin As Double
         Dim tipopaso, protipo As String
         Dim proxcentro, proycentro As Double
@@ -404,40 +404,11 @@ Partial Module Modul_ejes
                     Y1 = azactual
                     rcur = rcactual
                     parametroenlaproyect = paramactual
-                    rcantes2 = rcantes
-                    paramantes2 = paramantes
-                    If tipoantes = 1 Then tipopaso = "recta"
-                    If tipoantes = 2 Then tipopaso = "arco"
-                    If tipoantes = 3 Then tipopaso = "clotoide"
+                    rut_vecinos_clotoide(tipoantes, rcantes, tipoactual, rcactual, tipodespues, rcdespues, tipopaso, protipo, rcantes2, rcdespues2)
                     pkdespues2 = pkdespues
-                    rcdespues2 = rcdespues
-                    paramdespues2 = paramdespues
                     proxdespues2 = proxdespues
                     proydespues2 = proydespues
                     razdespues2 = razdespues
-                    If tipodespues = 1 Then protipo = "recta"
-                    If tipodespues = 2 Then protipo = "arco"
-                    If tipodespues = 3 Then protipo = "clotoide"
-                    ' Neighbours go to analiza_rep_clotoide with adjusted types. After a straight,
-                    ' a following clothoid is passed as an arc of this radius; before a straight,
-                    ' a preceding clothoid is passed the same way.
-                    If tipopaso = "recta" And protipo = "clotoide" Then
-                        protipo = "arco" : rcdespues2 = rcur : paramdespues2 = 0
-                    End If
-                    If tipopaso = "clotoide" And protipo = "recta" Then
-                        tipopaso = "arco" : rcantes2 = rcur : paramantes2 = 0
-                    End If
-                    ' Between two arcs of opposite sign, the neighbour on the side where the
-                    ' curvature changes sign is passed as a straight with zero radius.
-                    If tipoantes = 2 And rcantes < 0 And tipoactual = 3 And rcactual < 0 And tipodespues = 2 And rcdespues > 0 _
-        Or tipoantes = 2 And rcantes > 0 And tipoactual = 3 And rcactual > 0 And tipodespues = 2 And rcdespues < 0 Then
-                        protipo = "recta" : rcdespues2 = 0 : paramdespues2 = 0
-                    End If
-
-                    If tipoantes = 2 And rcantes < 0 And tipoactual = 3 And rcactual > 0 And tipodespues = 2 And rcdespues > 0 _
-        Or tipoantes = 2 And rcantes > 0 And tipoactual = 3 And rcactual < 0 And tipodespues = 2 And rcdespues < 0 Then
-                        tipopaso = "recta" : rcantes2 = 0 : paramantes2 = 0
-                    End If
 
                     paso = prolactual / 4
                     distnewmi = prolactual / 2
@@ -541,6 +512,41 @@ Partial Module Modul_ejes
             proyectadoSiNo = True
         End If
     End Sub
+    ''' <summary>
+    ''' Types and radii of a clothoid's neighbours as analiza_rep_clotoide takes them.
+    ''' </summary>
+    Private Sub rut_vecinos_clotoide(ByVal tipoantes As Integer, ByVal rcantes As Double, ByVal tipoactual As Integer, ByVal rcactual As Double,
+                                     ByVal tipodespues As Integer, ByVal rcdespues As Double,
+                                     ByRef tipopaso As String, ByRef protipo As String, ByRef rcantes2 As Double, ByRef rcdespues2 As Double)
+        rcantes2 = rcantes
+        If tipoantes = 1 Then tipopaso = "recta"
+        If tipoantes = 2 Then tipopaso = "arco"
+        If tipoantes = 3 Then tipopaso = "clotoide"
+        rcdespues2 = rcdespues
+        If tipodespues = 1 Then protipo = "recta"
+        If tipodespues = 2 Then protipo = "arco"
+        If tipodespues = 3 Then protipo = "clotoide"
+        ' Neighbours go to analiza_rep_clotoide with adjusted types. After a straight, a following
+        ' clothoid is passed as an arc of this radius; before a straight, a preceding clothoid is
+        ' passed the same way.
+        If tipopaso = "recta" And protipo = "clotoide" Then
+            protipo = "arco" : rcdespues2 = rcactual
+        End If
+        If tipopaso = "clotoide" And protipo = "recta" Then
+            tipopaso = "arco" : rcantes2 = rcactual
+        End If
+        ' Between two arcs of opposite sign, the neighbour on the side where the curvature changes
+        ' sign is passed as a straight with zero radius.
+        If tipoantes = 2 And rcantes < 0 And tipoactual = 3 And rcactual < 0 And tipodespues = 2 And rcdespues > 0 _
+        Or tipoantes = 2 And rcantes > 0 And tipoactual = 3 And rcactual > 0 And tipodespues = 2 And rcdespues < 0 Then
+            protipo = "recta" : rcdespues2 = 0
+        End If
+        If tipoantes = 2 And rcantes < 0 And tipoactual = 3 And rcactual > 0 And tipodespues = 2 And rcdespues > 0 _
+        Or tipoantes = 2 And rcantes > 0 And tipoactual = 3 And rcactual < 0 And tipodespues = 2 And rcdespues < 0 Then
+            tipopaso = "recta" : rcantes2 = 0
+        End If
+    End Sub
+
     'Metodo para localizar las coordenadas de un punto sobre el eje, partiendo del PK
     Sub rutlocaliza_X_Y_Az_sobreEje(ByVal alisteje As ArrayList, ByVal PKdestino As Double, ByRef Xpuneje As Double, ByRef Ypuneje As Double, ByRef AZpuneje As Double)
         Dim longitudleje, contador As Integer
@@ -606,6 +612,16 @@ tramoeje:
             Xpuneje = Xproyec1
             Ypuneje = Yproyec1
             AZpuneje = acimutproy
+        End If
+        'SI ES CLOTOIDE: con sus vecinos, como en rutlocaliza_dista_xyproyec
+        If tipoactual = 3 Then
+            Dim antes As regismatplanta_proyec
+            Dim despues As regismatplanta_proyec = alisteje.Item(contador + 1)
+            Dim tipopaso As String = "", protipo As String = ""
+            Dim rcantes2, rcdespues2 As Double
+            If contador > 0 Then antes = alisteje.Item(contador - 1)
+            rut_vecinos_clotoide(antes.protipo, antes.proradio, tipoactual, rcactual, despues.protipo, despues.proradio, tipopaso, protipo, rcantes2, rcdespues2)
+            analiza_rep_clotoide(prok, proxactual, proyactual, azactual, rcactual, Xpaso, paramactual, rcantes2, rcdespues2, despues.propk, despues.proAz, despues.proX, despues.proY, tipopaso, protipo, Xpuneje, Ypuneje, AZpuneje)
         End If
     End Sub
 

@@ -144,6 +144,32 @@ Public Class EjesTests
     End Sub
 
     <Fact>
+    Sub Punto_de_PK_sobre_una_clotoide()
+        Principal()
+        ' recta, clotoide A = 100 de 50 m a la derecha y arco R = 200 (MDT: PK, X, Y, acimut, parámetro, radio)
+        Dim fichero As String = Path.Combine(Path.GetTempPath(), "clotoide" & Guid.NewGuid.ToString("N") & ".eje")
+        File.WriteAllLines(fichero, {"0.000 1000.000 2000.000 40.966553 0 0",
+                                     "100.000 1060.000 2080.000 40.966553 100 0",
+                                     "150.000 1091.61797 2118.68894 48.924259 0 200",
+                                     "200.000 1130.48500 2149.93600 64.839753 0 0"})
+        Try
+            alisteje.Clear()
+            cargar_eje(fichero, "MDT", alisteje)
+            Assert.Equal(3, alisteje.Cast(Of regismatplanta_proyec)().ElementAt(1).protipo)
+            ' a 25 m del origen de la clotoide: x = s - s^5/40A^4, y = s^3/6A^2 - s^7/336A^6,
+            ' girado al acimut de la recta y hacia la derecha
+            Dim x, y, az As Double
+            rutlocaliza_X_Y_Az_sobreEje(alisteje, 125, x, y, az)
+            Assert.Equal(1075.20686, x, 3)
+            Assert.Equal(2099.84181, y, 3)
+            Assert.Equal(42.95599, az, 3)
+        Finally
+            alisteje.Clear()
+            File.Delete(fichero)
+        End Try
+    End Sub
+
+    <Fact>
     Sub Fondo_DXF_y_cajon_fondeado_se_cargan()
         Dim dxf As String = Path.Combine(Path.GetTempPath(), "fondo" & Guid.NewGuid.ToString("N") & ".dxf")
         Dim fondeado As String = Path.Combine(Path.GetTempPath(), "fondeado" & Guid.NewGuid.ToString("N") & ".txt")
