@@ -50,7 +50,6 @@ Public Class cSerialcommunication
                 linea = puerto.ReadLine()
                 linea = linea.TrimEnd(vbCr.ToCharArray)
                 RaiseEvent DatosRecibidos(linea)
-            Catch ex As TimeoutException
             Catch ex As Exception
                 Exit While
             End Try

@@ -82,7 +82,6 @@ Namespace Global.Microsoft.Office.Interop.Excel
 
         Default Public ReadOnly Property _Default(ByVal Index As Object) As Object Implements Sheets._Default
             Get
-                If TypeOf Index Is String Then Return New Worksheet(libro.Worksheet(CStr(Index)))
                 Return New Worksheet(libro.Worksheet(CInt(Index)))
             End Get
         End Property
@@ -112,10 +111,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
             Me.rango = rango
         End Sub
 
-        Public Property Value() As Object
-            Get
-                Return rango.FirstCell.Value
-            End Get
+        Public WriteOnly Property Value() As Object
             Set(ByVal valor As Object)
                 rango.Value = valor
             End Set

@@ -31,11 +31,7 @@ Public Class EjesTests
                      End Sub)
             Assert.True(ejecargado)
             Assert.Equal("Data Convert", oProyecto.eje_formato)
-            Dim dist, pk, x, y As Double, proyectado As Boolean
-            rut_calcula_DistPK(alisteje, 1038, 2034, dist, pk, x, y, proyectado)
-            Assert.True(proyectado)
-            Assert.Equal(50, pk, 3)
-            Assert.Equal(10, dist, 3)
+            ComprobarPKRecta()
             ' la extensión del eje llega al final de la recta
             Dim x0, y0, x1, y1 As Double
             hallar_minmaxEje(alisteje, x0, y0, x1, y1)
@@ -57,10 +53,7 @@ Public Class EjesTests
             Dim tipos As List(Of Integer) = alisteje.Cast(Of regismatplanta_proyec).Select(Function(r) r.protipo).ToList()
             Assert.Equal(1, tipos(0))
             Assert.Equal(2, tipos(1))
-            Dim dist, pk, x, y As Double, proyectado As Boolean
-            rut_calcula_DistPK(alisteje, 1038, 2034, dist, pk, x, y, proyectado)
-            Assert.Equal(50, pk, 3)
-            Assert.Equal(10, dist, 3)
+            ComprobarPKRecta()
         Finally
             alisteje.Clear()
             File.Delete(fichero)
@@ -271,10 +264,7 @@ Public Class LandXmlTests
         Dim xml As String = Fichero()
         Try
             Assert.Equal("Eje A|Eje B", Cargar(xml, "Eje B"))
-            Dim dist, pk, x, y As Double, proyectado As Boolean
-            rut_calcula_DistPK(alisteje, 1038, 2034, dist, pk, x, y, proyectado)
-            Assert.Equal(50, pk, 3)
-            Assert.Equal(10, dist, 3)
+            ComprobarPKRecta()
             ' cancelar deja el eje sin cargar
             Cargar(xml, "")
             Assert.Equal("", ejeseleccionado)
@@ -286,3 +276,16 @@ Public Class LandXmlTests
     End Sub
 
 End Class
+
+Module Ejes
+
+    ' el punto (1038, 2034) cae en la recta de (1000, 2000) a (1060, 2080): PK 50 y +10 a la derecha
+    Public Sub ComprobarPKRecta()
+        Dim dist, pk, x, y As Double, proyectado As Boolean
+        rut_calcula_DistPK(alisteje, 1038, 2034, dist, pk, x, y, proyectado)
+        Assert.True(proyectado)
+        Assert.Equal(50, pk, 3)
+        Assert.Equal(10, dist, 3)
+    End Sub
+
+End Module
