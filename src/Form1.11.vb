@@ -172,13 +172,13 @@ Partial Public Class Form1
         distLen = Math.Sqrt((V3_x - V2_x) ^ 2 + (V3_y - V2_y) ^ 2 + (V3_z - V2_z) ^ 2)
         dif_z = V3_z - V2_z
         diftpitch_ciento = dif_z / distLen * 100
-        diftpitch_rad = Math.Atan(V3_z - V2_z - (V3_y - V2_y))
+        diftpitch_rad = Math.Asin(dif_z / distLen) * 200 / Math.PI
 
         dif_Lenght = Math.Sqrt((V13_x - V2_x) ^ 2 + (V13_y - V2_y) ^ 2 + (V13_z - V2_z) ^ 2)
         ' dif_y holds the height difference between V13 and V2, not a y difference.
         dif_y = V13_z - V2_z
         diftroll_ciento = dif_y / dif_Lenght * 100
-        diftroll_rad = Math.Atan(V13_z - V2_z - (V13_y - V2_y))
+        diftroll_rad = Math.Asin(dif_y / dif_Lenght) * 200 / Math.PI
 
         Dim ang1, ang2 As Double
         Modul_graficos.halla_angulo_centesimal(proy1_ejex, proy1_ejey, proy3_eje_x, proy3_eje_y, ang1)
@@ -220,9 +220,12 @@ Partial Public Class Form1
     Public Sub rut_cabecerasGRID_PC()
 
         ' This replaces tablaPC with a new table. colorC_distancia is not reset here, so cached
-        ' colours may no longer match the new cells.
+        ' colours may no longer match the new cells. tablaC is emptied and rebuilt in place, so
+        ' the full table's gridPC stays bound to it.
         tablaPC = New Data.DataTable("tabla_PC")
         inicializaTabla_gridPC()
+        tablaC.Rows.Clear() : tablaC.Columns.Clear()
+        inicializaTabla_gridPC_ext()
     End Sub
 
     Private Sub gridSup_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles gridSup.MouseClick

@@ -489,6 +489,7 @@ Partial Public Class Form1
         Dim ar As New Form_configArchivos
         Toolconectar.Enabled = False
         ar.ShowDialog()
+        ar.Dispose()
         Toolconectar.Enabled = True
     End Sub
 

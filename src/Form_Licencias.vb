@@ -51,6 +51,7 @@ Public Class Form_Licencias
     Private Sub Button_Ampliar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Ampliar.Click
         Dim ampliacion As New Form_ampliaciónLicencias
         ampliacion.ShowDialog()
+        ampliacion.Dispose()
     End Sub
 
     Private Sub Button_Salir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Salir.Click

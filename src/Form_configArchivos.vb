@@ -437,6 +437,7 @@ Public Class Form_configArchivos
         ' Form_entraEje.
         nomEixcreat = ""
         frm.ShowDialog()
+        frm.Dispose()
         If nomEixcreat <> "" Then
             ' The old axis is dropped first, as in eliminaFichEje, and then replaced by the
             ' created file.

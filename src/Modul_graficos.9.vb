@@ -295,7 +295,7 @@ Partial Module Modul_graficos
 
                 ' With both kinds shown the step is the minor interval; every element is scanned
                 ' again for each marker.
-                If oProyecto.eje_verPKmaestro And oProyecto.eje_verPKnormal Then
+                If CBool(oProyecto.eje_verPKmaestro) And CBool(oProyecto.eje_verPKnormal) Then
                     mir = mir + intPKnormal
                     If mir < miPKfinal Then
                         Continue Do

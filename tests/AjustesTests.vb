@@ -76,8 +76,10 @@ Public Class AjustesTests
             Assert.Equal("30", Valor("Cajon", "cajon_Largo"))
             Assert.Equal(30, oCajon.ListaPuntos(2).Y_local)
         Finally
+            ' el cajón vuelve a calcularse con los valores de CaseCFG.ini, como al aceptar
             ReponerIni()
-            oCajon.ConfigurarCajon(oProyecto.cajon_Largo, oProyecto.cajon_Ancho, oProyecto.cajon_Alto)
+            Abrir(f.ToolconfigCajon, Sub(d) CType(d, Form_configCajon).Button_Aceptar.PerformClick())
+            ReponerIni()
         End Try
     End Sub
 
@@ -103,6 +105,9 @@ Public Class AjustesTests
     Sub Puntos_de_control_nuevo_y_guardado()
         Dim f As Form1 = Principal()
         Dim fichero As String = Path.Combine(Carpeta, "PuntosControl.ini")
+        ' con la tabla de datos completa abierta mientras se añade
+        f.ToolStripVisualizarTablaDeDatosCompleta.PerformClick()
+        Dim tablas As Form_verticesXYZ = Colocación_Bloques_1.My.MyProject.Forms.Form_verticesXYZ
         Try
             Abrir(f.Toolpilotes, Sub(d)
                 Dim p As Form_PuntosControl = d
@@ -118,7 +123,7 @@ Public Class AjustesTests
             Assert.Equal("1", ini.IniGet(fichero, "General", "total", ""))
             Assert.Equal("Proa", ini.IniGet(fichero, "PC_1", "nombre", ""))
             Assert.Equal("20.000", ini.IniGet(fichero, "PC_1", "offsetY", ""))
-            ' en la reproducción el punto se lista en gridPC
+            ' en la reproducción el punto se lista en gridPC y en la tabla completa
             Dim log As String = Reproducir(1)
             f.Toolconectar.PerformClick()
             Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
@@ -126,7 +131,10 @@ Public Class AjustesTests
             Dim tabla As DataTable = Campo(f, "tablaPC")
             Assert.Equal("Proa", tabla.Rows(0)(0))
             Assert.NotEqual("", CStr(tabla.Rows(0)(1)))
+            Assert.Equal("Proa", CStr(tablas.gridPC(0, 0).Value))
+            Assert.NotEqual(" ", CStr(tablas.gridPC(1, 0).Value))
         Finally
+            tablas.Close()
             File.Delete(fichero)
             oCajon.ConfigurarPuntosControl(fichero)
             oMoviles.ListaPuntosControl = New Collection

@@ -125,20 +125,28 @@ Module Programa
         Limpiar()
     End Sub
 
-    ' pulsa un botón o menú de Form1 y maneja cada diálogo que se abra; los mensajes se contestan
+    ' pulsa un botón o menú de Form1 y maneja cada diálogo que se abra; los mensajes se contestan.
+    ' Un fallo del manejador cierra su diálogo y la prueba falla con él, sin quedarse esperando.
     Public Sub Abrir(boton As ToolStripItem, manejador As Action(Of Form))
+        Dim fallo As Exception = Nothing
         Dim reloj As Timer = Vigilar(Sub(d)
-                                         If TypeOf d Is FormMsgBox Or d.GetType().Name = "MessageBoxForm" Then
-                                             Contestar(d)
-                                         Else
-                                             manejador(d)
-                                         End If
+                                         Try
+                                             If TypeOf d Is FormMsgBox Or d.GetType().Name = "MessageBoxForm" Then
+                                                 Contestar(d)
+                                             Else
+                                                 manejador(d)
+                                             End If
+                                         Catch ex As Exception
+                                             If fallo Is Nothing Then fallo = ex
+                                             d.Close()
+                                         End Try
                                      End Sub)
         Try
             boton.PerformClick()
         Finally
             Parar(reloj)
         End Try
+        If fallo IsNot Nothing Then Throw New InvalidOperationException("Falló el diálogo", fallo)
     End Sub
 
     ' elige el elemento de un combo; en los editables además se escribe (Mono no da TextChanged

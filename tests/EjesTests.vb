@@ -15,14 +15,18 @@ Public Class EjesTests
     <Fact>
     Sub Eje_recto_generado_se_carga_y_da_PK_y_distancia()
         Dim mpl As String = Path.Combine(Path.GetTempPath(), "recta" & Guid.NewGuid.ToString("N") & ".mpl")
+        Dim generar As Form = Nothing, liberado As Boolean
         Try
             Ficheros(Sub(d)
                          If TypeOf d Is Form_configArchivos Then
                              Dim a As Form_configArchivos = d
                              a.generarFichEje.PerformClick()
+                             ' Generar eje se libera al cerrarse (Mono lo finalizaría sin dueño)
+                             liberado = generar.IsDisposed
                              a.Button_Aceptar.PerformClick()
                          ElseIf TypeOf d Is Form_entraEje Then
                              Dim g As Form_entraEje = d
+                             generar = g
                              g.txtFicheroEje.Text = mpl
                              g.txtX1.Text = "1000" : g.txtY1.Text = "2000"
                              g.txtX2.Text = "1060" : g.txty2.Text = "2080"
@@ -30,6 +34,7 @@ Public Class EjesTests
                          End If
                      End Sub)
             Assert.True(ejecargado)
+            Assert.True(liberado)
             Assert.Equal("Data Convert", oProyecto.eje_formato)
             ComprobarPKRecta()
             ' la extensión del eje llega al final de la recta
@@ -40,6 +45,33 @@ Public Class EjesTests
         Finally
             Quitar()
             File.Delete(mpl)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub PK_maestros_y_normales_se_marcan_sobre_el_eje()
+        Dim f As Form1 = Principal()
+        Dim fichero As String = Path.Combine(Path.GetTempPath(), "eje" & Guid.NewGuid.ToString("N") & ".eje")
+        File.WriteAllLines(fichero, {"* eje de prueba", "0.000 1000.000 2000.000 40.966553 0 0", "100.000 1060.000 2080.000 40.966553 0 0"})
+        Try
+            cargar_eje(fichero, "MDT", alisteje)
+            ejecargado = True
+            Abrir(f.ToolconfigGraficos, Sub(d)
+                Dim g As Form_configGraficos = d
+                g.CheckPKmaestro.Checked = True
+                g.CheckPKnormal.Checked = True
+                Elegir(g.ComboIntervaloMaestro, "50")
+                Elegir(g.ComboIntervaloNormal, "10")
+                g.Button_Aceptar.PerformClick()
+            End Sub)
+            f.Toolzoomtot.PerformClick()
+            Assert.True(calIntervalPKeje)
+            ' una marca cada 10 m a lo largo de la recta, con su punto
+            Assert.InRange(numsecmentosPKeje, 9, 11)
+            Assert.Equal(1030, matdibupla(Enumerable.Range(1, numsecmentosPKeje).First(Function(i) matdibupla(i, 0) = 50), 1), 3)
+        Finally
+            File.Delete(fichero)
+            Quitar()
         End Try
     End Sub
 

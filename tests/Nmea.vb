@@ -24,24 +24,24 @@ Module Nmea
     End Function
 
     ' posición de cada antena del cajón de serie (1,1) (1,19) (9,10), cajón orientado al norte,
-    ' desplazado dy metros al norte
-    Public Function Antenas(Optional dy As Double = 0) As String()
+    ' desplazado dy metros al norte; con pendiente, cada antena sube pendiente · (x + y)
+    Public Function Antenas(Optional dy As Double = 0, Optional pendiente As Double = 0) As String()
         Dim lat0 As Double = 40.425, lon0 As Double = 3.6875
         Dim mLat As Double = 1 / 111034.0, mLon As Double = 1 / 84683.0
         Dim off(,) As Double = {{1, 1}, {1, 19}, {9, 10}}
         Dim r(2) As String
         For i As Integer = 0 To 2
-            r(i) = Gga(lat0 + (off(i, 1) + dy) * mLat, lon0 - off(i, 0) * mLon, 3)
+            r(i) = Gga(lat0 + (off(i, 1) + dy) * mLat, lon0 - off(i, 0) * mLon, 3 + pendiente * (off(i, 0) + off(i, 1)))
         Next
         Return r
     End Function
 
     ' LOG con cabecera y un bloque START por registro (GGA de los tres, VTG, GST y HDT del 1)
-    Public Sub EscribirLog(fichero As String, registros As Integer)
+    Public Sub EscribirLog(fichero As String, registros As Integer, Optional pendiente As Double = 0)
         Dim l As New List(Of String) From {"SOH", "VERSION,1.0.0.0", "FECHA,15/12/2026", "EOH"}
         For r As Integer = 0 To registros - 1
             Dim t As String = "12:00:" & r.ToString("00")
-            Dim g() As String = Antenas(r)
+            Dim g() As String = Antenas(r, pendiente)
             l.Add(t & ",START,DATA")
             For i As Integer = 0 To 2
                 l.Add(t & ",RAWDATA,GPS" & (i + 1) & "," & g(i))
@@ -55,9 +55,9 @@ Module Nmea
     End Sub
 
     ' prepara la reproducción de un LOG de prueba, como Ficheros con "reproducir" marcado
-    Public Function Reproducir(registros As Integer) As String
+    Public Function Reproducir(registros As Integer, Optional pendiente As Double = 0) As String
         Dim log As String = Path.Combine(Path.GetTempPath(), "sim_" & Guid.NewGuid.ToString & ".log")
-        EscribirLog(log, registros)
+        EscribirLog(log, registros, pendiente)
         oProyecto.Simulacion_Activada = True
         oSimula = New cSimula
         oSimula.Importar(log)

@@ -21,7 +21,8 @@ Public Class SimulacionTests
     <Fact>
     Sub La_reproduccion_mueve_los_receptores_y_el_cajon()
         Dim f As Form1 = Principal()
-        Dim log As String = Reproducir(3)
+        ' el cajón sube 1 cm por metro hacia el norte y hacia el este
+        Dim log As String = Reproducir(3, 0.01)
         Try
             f.Toolconectar.PerformClick()
             Assert.True(f.Timer1.Enabled)
@@ -33,6 +34,10 @@ Public Class SimulacionTests
             ' las antenas 1 y 2 están a 18 m en la misma meridiana
             Assert.Equal(18, Math.Sqrt((eq2.UTM_Este - eq1.UTM_Este) ^ 2 + (eq2.UTM_Norte - eq1.UTM_Norte) ^ 2), 1)
             Assert.InRange(eq1.UTM_Este, 441500, 441700)
+            ' pitch y roll en grados centesimales: la misma pendiente que muestran en %
+            Assert.InRange(Math.Abs(oMoviles.valorPitchCiento), 0.5, 2)
+            Assert.Equal(Math.Asin(oMoviles.valorPitchCiento / 100) * 200 / Math.PI, oMoviles.valorPitchGrados, 9)
+            Assert.Equal(Math.Asin(oMoviles.valorRollCiento / 100) * 200 / Math.PI, oMoviles.valorRollGrados, 9)
             Dim norte1 As Double = oCajon.ListaPuntos(9).Y_utm
             Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
             ' el registro siguiente está un metro más al norte
