@@ -113,12 +113,13 @@ Partial Public Class Form1
                 End If
                 ' With no geoid model and the constant option on, the orthometric height is the
                 ' ellipsoidal height plus the project constant. For example 52.300 plus "-48.150"
-                ' gives 4.150. In every other case it equals the ellipsoidal height, which
-                ' replaces whatever calcular_Proyectadas returned. Val reads only a period as the
-                ' decimal separator and gives 0 for text it cannot read.
+                ' gives 4.150. With no geoid model and no constant it equals the ellipsoidal
+                ' height. With a geoid model the height from calcular_Proyectadas (ellipsoidal
+                ' height minus the undulation) is kept. Val reads only a period as the decimal
+                ' separator and gives 0 for text it cannot read.
                 If oProyecto.geo_Geoide = 0 And oProyecto.geo_checkConstante = 1 Then
                     CotaOrto = CotaElip + Val(oProyecto.geo_Constante)
-                Else
+                ElseIf oProyecto.geo_Geoide = 0 Then
                     CotaOrto = CotaElip
                 End If
 
@@ -154,7 +155,7 @@ Partial Public Class Form1
 
                 If oProyecto.geo_Geoide = 0 And oProyecto.geo_checkConstante = 1 Then
                     CotaOrto = CotaElip + Val(oProyecto.geo_Constante)
-                Else
+                ElseIf oProyecto.geo_Geoide = 0 Then
                     CotaOrto = CotaElip
                 End If
 
@@ -182,7 +183,7 @@ Partial Public Class Form1
 
                 If oProyecto.geo_Geoide = 0 And oProyecto.geo_checkConstante = 1 Then
                     CotaOrto = CotaElip + Val(oProyecto.geo_Constante)
-                Else
+                ElseIf oProyecto.geo_Geoide = 0 Then
                     CotaOrto = CotaElip
                 End If
 

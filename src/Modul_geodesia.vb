@@ -1837,7 +1837,9 @@ finloop:
             lon_deci = 360 + lon_deci
         End If
 
-        intervLonDec = (lon_deciTOP - lon_deciZER) / (Enterregg - 1)
+        ' Columns step by the grid's own interval, as the node longitudes below do: the EGM08 rows
+        ' hold 21600 values and stop short of 360º, so 360 / (columns - 1) would not fit them.
+        intervLonDec = pasoLon
         intervLatDec = (lat_deciTOP - lat_deciZER) / (Enterosd - 1)
 
         ' The cell around the point: the node before it (Floor) and the next one, as 1-based

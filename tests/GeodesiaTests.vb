@@ -86,6 +86,44 @@ Public Class GeodesiaTests
             Dim p() As Double = Proyectar("00341.2500", "4025.5000", 100)
             ' lon: 0.25 del paso -> 50.5 y 54.5; lat: 0.3 del paso -> 51.7
             Assert.Equal(100 - 51.7, p(2), 6)
+            ' con EGM96 elegido, la cota de un fijo es la elipsoidal menos la ondulación (la antena 1
+            ' está a un metro del punto)
+            Dim f As Form1 = Principal()
+            oProyecto.geo_Geoide = 1
+            oProyecto.CargarGeodesia()
+            Dim log As String = Reproducir(1)
+            Try
+                f.Toolconectar.PerformClick()
+                Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
+                Dim eq1 As cEquipo = Campo(f, "oEquipo")
+                Assert.Equal(3, eq1.UTM_CotaElipsoidal, 3)
+                Assert.Equal(3 - 51.7, eq1.UTM_CotaOrtometrica, 2)
+            Finally
+                TerminarReproduccion(f, log)
+            End Try
+        Finally
+            File.Delete(fichero)
+            Restaurar()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Ondulacion_del_geoide_EGM08_en_su_banda()
+        Principal()
+        ' malla de 1': 40.425N cae entre las filas 2975 y 2976 (las 168 y 169 de EGM08_14.asc, tras
+        ' su cabecera) y 356.3125E entre las columnas 21379 (356.3º) y 21380
+        Dim fichero As String = Path.Combine(Carpeta, "Geoides", "EGM08_14.asc")
+        Dim lineas As New List(Of String) From {"cabecera"}
+        lineas.AddRange(Enumerable.Repeat("0", 167))
+        Dim ceros As String = String.Join(" ", Enumerable.Repeat("0", 21378))
+        lineas.Add(ceros & " 50.0 52.0")
+        lineas.Add(ceros & " 54.0 56.0")
+        File.WriteAllLines(fichero, lineas)
+        Try
+            TipoGeoide = "EGM08"
+            Dim p() As Double = Proyectar("00341.2500", "4025.5000", 100)
+            ' lon: 0.75 del paso -> 51.5 y 55.5; lat: 0.5 del paso -> 53.5
+            Assert.Equal(100 - 53.5, p(2), 6)
         Finally
             File.Delete(fichero)
             Restaurar()
