@@ -4,12 +4,12 @@
 Namespace Global.Aladdin.HASP
 
     Public Enum HaspStatus
-        StatusOk = 0
-        HaspNotFound = 7
+        StatusOk
+        HaspNotFound
     End Enum
 
     Public Enum HaspFileId
-        ReadWrite = 65524
+        ReadWrite
     End Enum
 
     Public Class HaspFeature
@@ -42,7 +42,7 @@ Namespace Global.Aladdin.HASP
     End Class
 
     Public Class Hasp
-        Public Shared ReadOnly SessionInfo As String = "<haspformat format=""sessioninfo""/>"
+        Public Shared ReadOnly SessionInfo As String = "datos de la sesión"
 
         Public Sub New(ByVal feature As HaspFeature)
         End Sub

@@ -76,6 +76,12 @@ Public Class TablasTests
                 Assert.Equal(oProyecto.cajon_Largo, hoja.Cell("A12").GetDouble())
                 Assert.Equal(oProyecto.cajon_BoffsetY, hoja.Cell("C17").GetDouble())
                 Assert.Equal("GPS1", hoja.Cell("E16").GetString())
+                ' los títulos de la plantilla, sobre o antes de cada valor
+                Assert.Equal("Length (m)", hoja.Cell("A11").GetString())
+                Assert.Equal("Seabed level (m):", hoja.Cell("B27").GetString())
+                Assert.Equal("Pitch (g)", hoja.Cell("A32").GetString())
+                Assert.Equal(oMoviles.valorPitchGrados, hoja.Cell("A33").GetDouble(), 9)
+                Assert.Equal("dif. height", hoja.Cell("E54").GetString())
             End Using
         Finally
             tablas.Close()
