@@ -5,7 +5,7 @@ Public Class ArranqueTests
         Dim f As Form1 = Principal()
         Assert.EndsWith("[DEMO]", f.Text)
         Assert.Equal("Archivo", f.ToolStripDropArchivo.Text)
-        Assert.Equal("Zoom total", f.Toolzoomtot.ToolTipText)
+        Assert.Equal("Puntos de control", f.Toolpilotes.ToolTipText)
         Assert.True(oCajon.ListaPuntos.Count = 9)
     End Sub
 

@@ -64,4 +64,30 @@ Public Class IniTests
         Assert.Equal("Sin transformación", leeretiqueta("edit_CalGeo", "frase9"))
     End Sub
 
+    <Fact>
+    Sub Las_etiquetas_dicen_lo_que_el_diseñador_pone_en_su_control()
+        Principal()
+        Dim fuentes As String = Path.GetFullPath(Path.Combine(Carpeta, "..", "..", "..", "..", "src"))
+        ' texto del diseñador de cada control, por formulario (el de Form1 está en Form1.4.vb)
+        Dim diseño As New Dictionary(Of String, String)
+        For Each fichero As String In Directory.GetFiles(fuentes, "*.vb")
+            Dim forma As String = Path.GetFileName(fichero).Split("."c)(0)
+            For Each m As Match In Regex.Matches(File.ReadAllText(fichero), "Me\.(\w+)\.(Text|ToolTipText) = ""([^""]*)""")
+                diseño(forma & "/" & m.Groups(1).Value & "." & m.Groups(2).Value) = Trim(m.Groups(3).Value)
+            Next
+        Next
+        Dim distintas As New List(Of String)
+        For Each fichero As String In Directory.GetFiles(fuentes, "*.vb")
+            Dim forma As String = Path.GetFileName(fichero).Split("."c)(0)
+            For Each m As Match In Regex.Matches(File.ReadAllText(fichero), "(\w+)\.(Text|ToolTipText) = leeretiqueta\(""([^""]*)"",\s*""([^""]*)""\)")
+                Dim texto As String = Nothing
+                If diseño.TryGetValue(forma & "/" & m.Groups(1).Value & "." & m.Groups(2).Value, texto) AndAlso leeretiqueta(m.Groups(3).Value, m.Groups(4).Value) <> texto Then
+                    distintas.Add(m.Groups(4).Value & " <> " & texto)
+                End If
+            Next
+        Next
+        ' el botón de referencias lleva en el diseñador la descripción del de geodesia
+        Assert.Equal({"ts2ConfigReferencias <> Geodesia"}, distintas)
+    End Sub
+
 End Class
