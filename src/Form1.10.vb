@@ -405,10 +405,11 @@ Partial Public Class Form1
 
                             ' Only activated points take a row, and N counts them so the rows are
                             ' packed without gaps. With points 1 and 3 activated, point 3 goes to
-                            ' row 1. tablaC, gridPC and colorCcomple_distancia need at least as
-                            ' many rows as there are activated points.
+                            ' row 1. A point added or activated before Guardar has no row yet in
+                            ' tablaC, and the loop stops there, as the main window's does.
                             N = N + 1
                             fila_bloque = N - 1
+                            If tablaC.Rows.Count < N Then Exit For
                             If vertice_proyectado = False Then 'coloca en gris el PK y distancia al eje
                                 PKstr = "- - -"
                                 Dstr = "- - -"

@@ -108,6 +108,10 @@ Public Class AjustesTests
         ' con la tabla de datos completa abierta mientras se añade
         f.ToolStripVisualizarTablaDeDatosCompleta.PerformClick()
         Dim tablas As Form_verticesXYZ = Colocación_Bloques_1.My.MyProject.Forms.Form_verticesXYZ
+        ' en la reproducción; un tick entre Aceptar y Guardar no falla aunque la tabla no tenga aún
+        ' la fila del punto nuevo
+        Dim log As String = Reproducir(5)
+        f.Toolconectar.PerformClick()
         Try
             Abrir(f.Toolpilotes, Sub(d)
                 Dim p As Form_PuntosControl = d
@@ -118,22 +122,21 @@ Public Class AjustesTests
                 p.txtoffY.Text = "20"
                 p.txtoffZ.Text = "0"
                 p.Button_OK.PerformClick()
+                Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
                 p.Button_Guardar.PerformClick()
             End Sub)
             Assert.Equal("1", ini.IniGet(fichero, "General", "total", ""))
             Assert.Equal("Proa", ini.IniGet(fichero, "PC_1", "nombre", ""))
             Assert.Equal("20.000", ini.IniGet(fichero, "PC_1", "offsetY", ""))
-            ' en la reproducción el punto se lista en gridPC y en la tabla completa
-            Dim log As String = Reproducir(1)
-            f.Toolconectar.PerformClick()
+            ' tras Guardar el punto se lista en gridPC y en la tabla completa
             Llamar(f, "Timer1_Tick", f, EventArgs.Empty)
-            TerminarReproduccion(f, log)
             Dim tabla As DataTable = Campo(f, "tablaPC")
             Assert.Equal("Proa", tabla.Rows(0)(0))
             Assert.NotEqual("", CStr(tabla.Rows(0)(1)))
             Assert.Equal("Proa", CStr(tablas.gridPC(0, 0).Value))
             Assert.NotEqual(" ", CStr(tablas.gridPC(1, 0).Value))
         Finally
+            TerminarReproduccion(f, log)
             tablas.Close()
             File.Delete(fichero)
             oCajon.ConfigurarPuntosControl(fichero)
