@@ -746,8 +746,8 @@ siguiente:
             ' Only line types 0 to 3 are mapped. Any other value leaves tipo at 0.
             If tipolinea = 0 Then tipo = 1 'solid
             If tipolinea = 1 Then tipo = 2 'dash
-            If tipolinea = 2 Then tipo = 3 'dot
-            If tipolinea = 3 Then tipo = 4 'dashdot
+            If tipolinea = 2 Then tipo = 3 'dashdot
+            If tipolinea = 3 Then tipo = 4 'dot
             Dim X1#
             Dim Y1#
             Dim X2#
