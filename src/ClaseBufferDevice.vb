@@ -72,7 +72,7 @@ Public Class ClaseBufferDevice
             GGA_Str = RAW_GGA
         End Get
         Set(Value As String)
-            MessageGGA = Value
+            RAW_GGA = Value
         End Set
     End Property
 
@@ -81,7 +81,7 @@ Public Class ClaseBufferDevice
             VTG_Str = RAW_VTG
         End Get
         Set(ByVal value As String)
-            MessageVTG = value
+            RAW_VTG = value
         End Set
     End Property
 
@@ -90,7 +90,7 @@ Public Class ClaseBufferDevice
             GST_Str = RAW_GST
         End Get
         Set(ByVal value As String)
-            MessageGST = value
+            RAW_GST = value
         End Set
     End Property
 
@@ -99,7 +99,7 @@ Public Class ClaseBufferDevice
             HDT_Str = RAW_HDT
         End Get
         Set(ByVal value As String)
-            MessageHDT = value
+            RAW_HDT = value
         End Set
     End Property
 
@@ -490,7 +490,7 @@ Public Class ClaseBufferDevice
             VGK_Str = RAW_VGK
         End Get
         Set(ByVal value As String)
-            MessageVGK = value
+            RAW_VGK = value
         End Set
     End Property
     Public Property Message_VGK() As String
@@ -841,6 +841,6 @@ Public Class ClaseBufferDevice
         Dim unixOriginDate As New DateTime(1970, 1, 1, 0, 0, 0, 0)
 
         'Get the total seconds (E.g. 1298598565)
-        Return (currDate - unixOriginDate.ToLocalTime).TotalSeconds
+        Return (currDate - unixOriginDate).TotalSeconds
     End Function
 End Class

@@ -363,7 +363,7 @@ Public Class cEquipo
     Private Function GetUnixTimestamp(ByVal currDate As DateTime) As Double
         ' Result is in seconds, the unit the 5-second staleness checks in CopiarDatos compare
         ' against.
-        Return (currDate - New DateTime(1970, 1, 1, 0, 0, 0, 0).ToLocalTime).TotalSeconds
+        Return (currDate - New DateTime(1970, 1, 1, 0, 0, 0, 0)).TotalSeconds
     End Function
 
     ''' <summary>
