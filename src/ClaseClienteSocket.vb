@@ -52,7 +52,7 @@ Public Class ClaseClienteSocket
 
     ''' <summary>
     ''' Waits up to 30 polls of 50 ms, about 1.5 s, for the connection thread to set isConnected.
-    ''' That thread is then aborted whether or not it finished.
+    ''' That thread is then aborted unless it has connected.
     ''' </summary>
     Public Function Conectar() As Boolean
         isConnected = False
@@ -70,7 +70,11 @@ Public Class ClaseClienteSocket
             Threading.Thread.Sleep(50)
         End While
 
-        hiloConexionTCP.Abort()
+        SyncLock Me
+            If Not isConnected Then
+                hiloConexionTCP.Abort()
+            End If
+        End SyncLock
 
         Return isConnected
     End Function
@@ -83,23 +87,32 @@ Public Class ClaseClienteSocket
 
             clienteTCP.Connect(IP, Puerto)
 
-            mensajesEnviarRecibir = clienteTCP.GetStream
+            SyncLock Me
+                mensajesEnviarRecibir = clienteTCP.GetStream
 
-            hiloMensajeServidor = New Threading.Thread(AddressOf LeerSocket)
-            hiloMensajeServidor.Start()
+                hiloMensajeServidor = New Threading.Thread(AddressOf LeerSocket)
+                hiloMensajeServidor.Start()
 
-            isConnected = True
+                isConnected = True
+            End SyncLock
 
         Catch ex As Exception
             isConnected = False
+            If clienteTCP IsNot Nothing Then
+                clienteTCP.Close()
+            End If
         End Try
 
     End Sub
 
     Public Sub Desconectar()
 
-        clienteTCP.Close()
-        hiloMensajeServidor.Abort()
+        If clienteTCP IsNot Nothing Then
+            clienteTCP.Close()
+        End If
+        If hiloMensajeServidor IsNot Nothing Then
+            hiloMensajeServidor.Abort()
+        End If
 
     End Sub
 
