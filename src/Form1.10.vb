@@ -60,7 +60,8 @@ Partial Public Class Form1
                         tablaV.Rows(i - 1)(5) = "- - -"
                         tablaV.Rows(i - 1)(6) = "- - -"
                         tablaV.Rows(i - 1)(7) = "- - -"
-                        Form_verticesXYZ.gridVertices(5, i - 1).Style.BackColor = Color.White
+                        colorVcomple_distancia(i - 1) = Color.White
+                        Form_verticesXYZ.gridVertices(4, i - 1).Style.BackColor = Color.White
                     Next
                 Else
                     For i = 1 To 9
@@ -324,6 +325,9 @@ Partial Public Class Form1
                     tablaG.Rows(0)(4) = Dstr
 
                     tablaG.Rows(0)(5) = PKstr
+                    For c As Integer = 1 To 5
+                        Form_verticesXYZ.gridGPS(c, 0).Style.BackColor = Color.White
+                    Next
 
                 End If
 
@@ -356,6 +360,9 @@ Partial Public Class Form1
                     tablaG.Rows(1)(4) = Dstr
 
                     tablaG.Rows(1)(5) = PKstr
+                    For c As Integer = 1 To 5
+                        Form_verticesXYZ.gridGPS(c, 1).Style.BackColor = Color.White
+                    Next
 
                 End If
 
@@ -387,6 +394,9 @@ Partial Public Class Form1
                     tablaG.Rows(2)(4) = Dstr
 
                     tablaG.Rows(2)(5) = PKstr
+                    For c As Integer = 1 To 5
+                        Form_verticesXYZ.gridGPS(c, 2).Style.BackColor = Color.White
+                    Next
 
                 End If
 
@@ -477,6 +487,7 @@ Partial Public Class Form1
                 tablaVinf.Rows(i - 5)(3) = "- - -"
                 tablaVinf.Rows(i - 5)(4) = "- - -"
                 tablaVinf.Rows(i - 5)(5) = "- - -"
+                colorV_distancia(i) = Color.White
                 gridInf(3, i - 5).Style.BackColor = Color.White
             Next
         Else
@@ -630,6 +641,7 @@ Partial Public Class Form1
                 tablaVsup.Rows(i - 1)(3) = "- - -"
                 tablaVsup.Rows(i - 1)(4) = "- - -"
                 tablaVsup.Rows(i - 1)(5) = "- - -"
+                colorV_distancia(i) = Color.White
                 gridSup(3, i - 1).Style.BackColor = Color.White
             Next
         Else
