@@ -361,9 +361,9 @@ Partial Public Class Form1
         Dim t As String
         Dim oLog_elem As cLogElement
 
-        ' "hh" is a 12-hour clock with no AM/PM, so 14:05:00 and 02:05:00 are both logged as
-        ' "02:05:00", giving a type field of "02:05:00,RAWDATA,".
-        t = System.DateTime.Now.ToString("hh:mm:ss")
+        ' "HH" is a 24-hour clock, so 14:05:00 is logged as "14:05:00" and 02:05:00 as
+        ' "02:05:00", giving a type field such as "14:05:00,RAWDATA,".
+        t = System.DateTime.Now.ToString("HH:mm:ss")
         oLog_elem = New cLogElement
         oLog_elem.Tipus = t & ",RAWDATA,"
         oLog_elem.Cadena = sCadena
