@@ -266,8 +266,8 @@ Public Class FormAñadir_Elipso
     End Sub
 
     Private Sub textBlocal_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textBlocal.LostFocus
-        ' Limits for b are applied here only when b mode is off.
-        If opcionB.Checked = False Then
+        ' Limits for b are applied here only when b mode is on.
+        If opcionB.Checked = True Then
             If Trim(textBlocal.Text) <> "" And Val(textBlocal.Text) < 6354000 Then
                 textBlocal.Text = "6354000"
                 MsgBox(frase8, MsgBoxStyle.Information, frase0)
@@ -275,7 +275,7 @@ Public Class FormAñadir_Elipso
             End If
         End If
 
-        If opcionB.Checked = False Then
+        If opcionB.Checked = True Then
             If Trim(textBlocal.Text) <> "" And Val(textBlocal.Text) > 6359000 Then
                 textBlocal.Text = "6359000"
                 MsgBox(frase9, MsgBoxStyle.Information, frase0)
@@ -305,8 +305,8 @@ Public Class FormAñadir_Elipso
 
     Private Sub textachatalocal_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textachatalocal.LostFocus
 
-        ' Limits for 1/f are applied here only when 1/f mode is off.
-        If opcion1F.Checked = False Then
+        ' Limits for 1/f are applied here only when 1/f mode is on.
+        If opcion1F.Checked = True Then
             If Trim(textachatalocal.Text) <> "" And Val(textachatalocal.Text) < 236 Then
                 textachatalocal.Text = "236"
                 MsgBox(frase10, MsgBoxStyle.Information, frase0)
@@ -314,7 +314,7 @@ Public Class FormAñadir_Elipso
             End If
         End If
 
-        If opcion1F.Checked = False Then
+        If opcion1F.Checked = True Then
             If Trim(textachatalocal.Text) <> "" And Val(textachatalocal.Text) > 398 Then
                 textachatalocal.Text = "398"
                 MsgBox(frase11, MsgBoxStyle.Information, frase0)
