@@ -15,6 +15,7 @@ Partial Public Class FormEditCalGeo
         '
         Dim formInputz As FormcambioZonaDatum
         formInputz = New FormcambioZonaDatum
+        Try
         '
         Dim cerrarinma As Boolean
         '
@@ -173,7 +174,7 @@ Partial Public Class FormEditCalGeo
                                resp_dife = False Then
                             formInputz.rotulo = frase11
                             formInputz.activaZona = True
-                            formInputz.txtZona = textZona.Text
+                            formInputz.txtZona = cajaZona().Text
                             formInputz.activaDatum = True
                             formInputz.txtDatum = textDatum.Text
                             formInputz.ShowDialog()
@@ -184,7 +185,7 @@ Partial Public Class FormEditCalGeo
                                 Exit Sub
                                 '
                             End If
-                            textZona.Text = formInputz.txtZona
+                            cajaZona().Text = formInputz.txtZona
                             textDatum.Text = formInputz.txtDatum
                         End If
                         '
@@ -192,7 +193,7 @@ Partial Public Class FormEditCalGeo
                             resp_dife_zona = False Then
                             formInputz.rotulo = frase12
                             formInputz.activaZona = False
-                            formInputz.txtZona = textZona.Text
+                            formInputz.txtZona = cajaZona().Text
                             formInputz.activaDatum = True
                             formInputz.txtDatum = textDatum.Text
                             formInputz.ShowDialog()
@@ -202,7 +203,7 @@ Partial Public Class FormEditCalGeo
                                 Exit Sub
                                 '
                             End If
-                            textZona.Text = formInputz.txtZona
+                            cajaZona().Text = formInputz.txtZona
                             textDatum.Text = formInputz.txtDatum
                         End If
                         '
@@ -210,7 +211,7 @@ Partial Public Class FormEditCalGeo
                             resp_dife_zona = True Then
                             formInputz.rotulo = frase13
                             formInputz.activaZona = True
-                            formInputz.txtZona = textZona.Text
+                            formInputz.txtZona = cajaZona().Text
                             formInputz.activaDatum = False
                             formInputz.txtDatum = textDatum.Text
                             formInputz.ShowDialog()
@@ -220,7 +221,7 @@ Partial Public Class FormEditCalGeo
                                 Exit Sub
                                 '
                             End If
-                            textZona.Text = formInputz.txtZona
+                            cajaZona().Text = formInputz.txtZona
                             textDatum.Text = formInputz.txtDatum
                         End If
                         '
@@ -228,7 +229,7 @@ Partial Public Class FormEditCalGeo
                             resp_dife_zona = True Then
                             formInputz.rotulo = frase14
                             formInputz.activaZona = True
-                            formInputz.txtZona = textZona.Text
+                            formInputz.txtZona = cajaZona().Text
                             formInputz.activaDatum = True
                             formInputz.txtDatum = textDatum.Text
                             formInputz.ShowDialog()
@@ -238,7 +239,7 @@ Partial Public Class FormEditCalGeo
                                 Exit Sub
                                 '
                             End If
-                            textZona.Text = formInputz.txtZona
+                            cajaZona().Text = formInputz.txtZona
                             textDatum.Text = formInputz.txtDatum
                         End If
                         '
@@ -455,6 +456,15 @@ Partial Public Class FormEditCalGeo
         '
         Me.Close()
         '
+        Finally
+            formInputz.Dispose()
+        End Try
     End Sub
+
+    Private Function cajaZona() As System.Windows.Forms.Control
+        If ComboProyec.SelectedIndex = 1 Then Return textZona1sp
+        If ComboProyec.SelectedIndex = 2 Then Return textZona2sp
+        Return textZona
+    End Function
 
 End Class
