@@ -939,7 +939,7 @@ Partial Public Class FormEditCalGeo
                         End If
 
                         textFalsoN2sp.Text = mattabla(posi, 10)
-                        textFalsoN1sp.BackColor = Color.White
+                        textFalsoN2sp.BackColor = Color.White
 
                         textFalsoE2sp.Text = mattabla(posi, 11)
                         textFalsoE2sp.BackColor = Color.White
@@ -1344,7 +1344,7 @@ Partial Public Class FormEditCalGeo
                         End If
 
                         textFalsoN2sp.Text = mattabla(posi, 10)
-                        textFalsoN1sp.BackColor = Color.White
+                        textFalsoN2sp.BackColor = Color.White
 
                         textFalsoE2sp.Text = mattabla(posi, 11)
                         textFalsoE2sp.BackColor = Color.White
