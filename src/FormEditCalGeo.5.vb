@@ -57,7 +57,7 @@ Partial Public Class FormEditCalGeo
         ' count as a change.
         If oriElipL <> Trim(comboElipL.Text) Or oriAlocal <> Trim(textAlocal.Text) Or oriBlocal <> Trim(textBlocal.Text) Then DifElipsoide = True
 
-        If checkUTM.Checked And oriUTM = "no" Then DifProyeccion = True
+        If (checkUTM.Checked And oriUTM = "no") Or (Not checkUTM.Checked And oriUTM = "si") Then DifProyeccion = True
         If oriProyec <> ComboProyec.Text Or oriHUSO <> Trim(Huso1.Text) Or orizona <> textZona.Text Or oriLocalizacion <> comboLocalizacion.Text Then DifProyeccion = True
         If oriLonCentral <> textLonCentral.Text Or oriLongitud <> comboLongitud.Text Or oriLatCentral <> textLadCentral.Text Or oriHemisferio <> comboHemisferio.Text Then DifProyeccion = True
 
@@ -498,7 +498,7 @@ Partial Public Class FormEditCalGeo
     End Sub
 
     Private Sub textYa_TextChanged(sender As Object, e As EventArgs) Handles textYa.TextChanged
-        If comboMetodo.Text = frase9 Or comboMetodo.Text = "Molodensky" And textYa.Focused = True Then
+        If (comboMetodo.Text = frase9 Or comboMetodo.Text = "Molodensky") And textYa.Focused = True Then
             textYde.Text = Format(Val(textYa.Text) * -1, "0.000")
             rutpunto(textYde.Text)
         End If
