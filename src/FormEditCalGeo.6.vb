@@ -384,13 +384,13 @@ siguienteLinea:
 
     Private Sub textParalelo12sp_LostFocus(sender As System.Object, e As System.EventArgs) Handles textParalelo12sp.LostFocus
 
-        rut_darformato_geodesica(textParalelo12sp.Text, "longitud")
+        rut_darformato_geodesica(textParalelo12sp.Text, "latitud")
 
     End Sub
 
     Private Sub textParalelo22sp_LostFocus(sender As System.Object, e As System.EventArgs) Handles textParalelo22sp.LostFocus
 
-        rut_darformato_geodesica(textParalelo22sp.Text, "longitud")
+        rut_darformato_geodesica(textParalelo22sp.Text, "latitud")
 
     End Sub
 
@@ -460,6 +460,7 @@ siguienteLinea:
                     Exit For
                 End If
             Next iii
+            If pos_fin_min = 0 Then GoTo finGeodet
 
             If pos_fin_min = NumCar Then
                 texto_min = Mid(texto, pos_inic_min, pos_fin_min - pos_inic_min + 1)
