@@ -28,6 +28,7 @@ Public Class Form_Idioma
 
         Do
             numfiles = numfiles + 1
+            If numfiles > UBound(fichero) Then ReDim Preserve fichero(numfiles)
             fichero(numfiles) = ficheroini
             ' Dir() without arguments returns the next match of the previous pattern, and "" once
             ' none remain.
@@ -38,7 +39,7 @@ Public Class Form_Idioma
             ficheroini = fichero(f)
             lenguaje = ""
             lenguaje = LFC_ini.IniGet(oProyecto.direccionbase & "\Idiomas\" & ficheroini, "idioma", "lenguaje", "")
-            If lenguaje <> "" Then
+            If lenguaje <> "" And y < 10 Then
                 ' Only files with a non-empty lenguaje key get a row, so a row number can differ
                 ' from the fichero index.
                 y = y + 1
@@ -76,7 +77,7 @@ Public Class Form_Idioma
         End If
 
         ' Three languages give 100 + 90 = 190; Resize then puts the buttons at 130.
-        Me.Height = 100 + (y * 30)
+        Me.Height = 100 + (Math.Min(y, 5) * 30)
 
         ' If the current language matches no row, no option is checked.
         For i = 1 To y
