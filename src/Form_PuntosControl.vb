@@ -59,8 +59,8 @@ Public Class Form_PuntosControl
         ' the same order.
         oMoviles.ListaPuntosControl = New Collection
         For i = 1 To oCajon.ListaPuntosControl.Count
-            ' Thickness and type are passed here as 1 and 1, not read from the point.
-            Dim oPuntoPant As New cCoordPantalla(oCajon.ListaPuntosControl(i).nombre, oCajon.ListaPuntosControl(i).activado, oCajon.ListaPuntosControl(i).Color, oCajon.ListaPuntosControl(i).Radio, 1, 1)
+            ' Thickness and type are read from the point, as in Guardar.
+            Dim oPuntoPant As New cCoordPantalla(oCajon.ListaPuntosControl(i).nombre, oCajon.ListaPuntosControl(i).activado, oCajon.ListaPuntosControl(i).Color, oCajon.ListaPuntosControl(i).Radio, oCajon.ListaPuntosControl(i).grosor, oCajon.ListaPuntosControl(i).tipo)
             oMoviles.ListaPuntosControl.Add(oPuntoPant)
         Next
 
