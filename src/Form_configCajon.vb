@@ -1161,13 +1161,20 @@ Public Class Form_configCajon
 
         ' Until Load has filled every field this returns at once. Otherwise the TextChanged and
         ' SelectedIndexChanged events raised while loading would draw from half-filled fields.
-        If Me.dibujoCajonEnabled = False Then Exit Sub
+        If Me.dibujoCajonEnabled = False Then
+            brush_letras.Dispose()
+            Exit Sub
+        End If
 
         ' Every redraw makes a new bitmap sized from the current PictureCajon and shows it as the
         ' picture's image; all drawing goes through g_cajon.
+        Dim bmpAnterior As Bitmap = Me.bmp_cajon
+        If Me.g_cajon IsNot Nothing Then Me.g_cajon.Dispose()
+        If Me.gmom_cajon IsNot Nothing Then Me.gmom_cajon.Dispose()
         Me.bmp_cajon = New Bitmap(PictureCajon.Width, PictureCajon.Height)
         Me.g_cajon = Graphics.FromImage(bmp_cajon)
         Me.PictureCajon.Image = Me.bmp_cajon
+        If bmpAnterior IsNot Nothing Then bmpAnterior.Dispose()
         Me.gmom_cajon = Me.PictureCajon.CreateGraphics()
 
         Dim i As Integer
@@ -1367,6 +1374,8 @@ Public Class Form_configCajon
         dibuja_flecha(colorLinea, 1, 1, x1, 25, i)
         dibuja_flecha(colorLinea, 1, 1, x1, Me.PictureCajon.Height / 2, i)
         dibuja_flecha(colorLinea, 1, 1, x1, Me.PictureCajon.Height - 25, i)
+
+        brush_letras.Dispose()
 
 
     End Sub
