@@ -261,9 +261,10 @@ Public Class Form_configComunicaciones
 
 
     Private Sub txtGPS1_Puerto_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGPS1_Puerto.LostFocus
-        ' Val reads only the leading number, so "80x" gives 80 and "abc" or an empty box gives 0,
-        ' which passes. Values from 0 to 65000 are accepted.
-        If Val(txtGPS1_Puerto.Text) < 0 Or Val(txtGPS1_Puerto.Text) > 65000 Then
+        ' The text must be a whole number, so "80x", "abc" or an empty box fail. Values from 0
+        ' to 65535 are accepted.
+        Dim puerto As Integer
+        If Not Integer.TryParse(txtGPS1_Puerto.Text, puerto) OrElse puerto < 0 OrElse puerto > 65535 Then
             txtGPS1_Puerto.BackColor = Color.LightPink
             mensaje_errorPort1 = "GPS1 _ " + frase2
         Else
@@ -272,7 +273,8 @@ Public Class Form_configComunicaciones
         End If
     End Sub
     Private Sub txtGPS2_Puerto_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGPS2_Puerto.LostFocus
-        If Val(txtGPS2_Puerto.Text) < 0 Or Val(txtGPS2_Puerto.Text) > 65000 Then
+        Dim puerto As Integer
+        If Not Integer.TryParse(txtGPS2_Puerto.Text, puerto) OrElse puerto < 0 OrElse puerto > 65535 Then
             txtGPS2_Puerto.BackColor = Color.LightPink
             mensaje_errorPort2 = "GPS2 _ " + frase2
         Else
@@ -281,7 +283,8 @@ Public Class Form_configComunicaciones
         End If
     End Sub
     Private Sub txtGPS3_Puerto_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGPS3_Puerto.LostFocus
-        If Val(txtGPS3_Puerto.Text) < 0 Or Val(txtGPS3_Puerto.Text) > 65000 Then
+        Dim puerto As Integer
+        If Not Integer.TryParse(txtGPS3_Puerto.Text, puerto) OrElse puerto < 0 OrElse puerto > 65535 Then
             txtGPS3_Puerto.BackColor = Color.LightPink
             mensaje_errorPort3 = "GPS3 _ " + frase2
         Else

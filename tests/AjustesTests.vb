@@ -20,14 +20,16 @@ Public Class AjustesTests
                 abiertoTrasError = c.Visible
                 c.txtGPS2_IP.Text = "127.0.0.2"
                 Llamar(c, "txtGPS2_IP_LostFocus", c.txtGPS2_IP, EventArgs.Empty)
-                c.txtGPS2_Puerto.Text = "6000"
+                c.txtGPS2_Puerto.Text = "65100"
+                Llamar(c, "txtGPS2_Puerto_LostFocus", c.txtGPS2_Puerto, EventArgs.Empty)
                 c.Button_Aceptar.PerformClick()
+                Assert.False(c.Visible)
             End Sub)
             Assert.True(rosa)
             Assert.True(abiertoTrasError)
             Assert.Equal("127.0.0.2", Valor("Config", "IP_GPS2"))
-            Assert.Equal("6000", Valor("Config", "Port_GPS2"))
-            Assert.Equal("6000", oProyecto.GPS2_PuertoTCP)
+            Assert.Equal("65100", Valor("Config", "Port_GPS2"))
+            Assert.Equal("65100", oProyecto.GPS2_PuertoTCP)
         Finally
             ReponerIni()
         End Try
