@@ -6,6 +6,8 @@ Public Class Form_configGraficos
     Dim frase2 As String
     Dim frase3 As String
     Dim frase4 As String
+    Dim colorfondoant As Integer
+    Dim colorrejillaant As Integer
 
     Private Sub Form_configGraficos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -31,6 +33,8 @@ Public Class Form_configGraficos
         ComboGridintervalo.Items.Add("1000")
         ComboGridintervalo.Items.Add("2000")
 
+        colorfondoant = oProyecto.color_fondo
+        colorrejillaant = oProyecto.color_rejilla
         colfondo.BackColor = System.Drawing.Color.FromArgb(oProyecto.color_fondo)
         colrejilla.BackColor = System.Drawing.Color.FromArgb(oProyecto.color_rejilla)
         ' Flags are stored as the strings "true" and "false". Any other stored text loads as
@@ -356,6 +360,8 @@ Public Class Form_configGraficos
     End Sub
 
     Private Sub Button_Cancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Cancelar.Click
+        oProyecto.color_fondo = colorfondoant
+        oProyecto.color_rejilla = colorrejillaant
         Me.Hide()
         Close()
 
@@ -369,7 +375,7 @@ Public Class Form_configGraficos
         Else
             colfondo.BackColor = Drawing.Color.Black
         End If
-        ' Written to oProyecto at once. Cancelar closes without restoring the previous value.
+        ' Written to oProyecto at once. Cancelar restores the value held when the form loaded.
         oProyecto.color_fondo = colfondo.BackColor.ToArgb
     End Sub
 
@@ -377,8 +383,8 @@ Public Class Form_configGraficos
         Me.ColorDialog1.Color = colrejilla.BackColor
         If Me.ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             colrejilla.BackColor = Me.ColorDialog1.Color
-            ' Also written immediately, unlike the two trace colours and the PK colour, which
-            ' reach oProyecto only through Aceptar.
+            ' Also written immediately, and restored by Cancelar, unlike the two trace colours
+            ' and the PK colour, which reach oProyecto only through Aceptar.
             oProyecto.color_rejilla = colrejilla.BackColor.ToArgb
         End If
     End Sub
