@@ -103,7 +103,7 @@ Partial Class Form_configReferencias
         '
         'Button_Cancelar
         '
-        Me.Button_Cancelar.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Button_Cancelar.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Button_Cancelar.Location = New System.Drawing.Point(223, 312)
         Me.Button_Cancelar.Name = "Button_Cancelar"
         Me.Button_Cancelar.Size = New System.Drawing.Size(79, 22)
