@@ -184,6 +184,7 @@ Public Class Form_verticesXYZ
                 ' OpenMode.Output creates the file, or empties an existing one.
                 FileOpen(numfichExport, nomfichExport, OpenMode.Output)
             End If
+            Try
             Select Case i
                 Case Is = 1         'formato de exportacion 1
                     export_Fecha()
@@ -193,7 +194,7 @@ Public Class Form_verticesXYZ
                     export_Vertices()
                 Case Is = 3         'formato de exportacion 3
                     export_Fecha()
-                    export_Vertices()
+                    export_PuntosControl()
                 Case Is = 4         'formato de exportacion 4
                     export_Fecha()
                     export_GPS()
@@ -206,7 +207,9 @@ Public Class Form_verticesXYZ
                 Case Is = 6
                     export_formatoCompleto_xls()
             End Select
-            FileClose(numfichExport)                 'cierre del fichero datos
+            Finally
+                FileClose(numfichExport)                 'cierre del fichero datos
+            End Try
 
             MsgBox(frase3, vbInformation, frase0)           'msg. aviso
         End If
@@ -948,6 +951,7 @@ Public Class Form_verticesXYZ
         rutplantillaCase = sfile & "\" & "Plantilla_Informe_Case.xlsx"    'establece la ruta de la plantilla
 
         fichterm = New Excel.Application
+        Try
 
         ' Open raises an exception here if the template cannot be found or read.
         libroInforme = fichterm.Workbooks.Open(rutplantillaCase)            ' abre el libro
@@ -1228,11 +1232,13 @@ Public Class Form_verticesXYZ
         ' blank layout unless the user picks its own path.
         libroInforme.SaveAs(nomfichExport)        ' aplica el nombre.
 
+        Finally
         hojaInforme = Nothing
         libroInforme = Nothing
         ' Quit ends the Excel instance this routine started.
         fichterm.Quit()                                 ' cierra el excel
         fichterm = Nothing
+        End Try
 
     End Sub
 

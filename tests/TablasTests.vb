@@ -47,7 +47,7 @@ Public Class TablasTests
     <Fact>
     Sub Formatos_de_texto_de_vertices_puntos_y_completo()
         Dim titulos As New Dictionary(Of Integer, String()) From {
-            {2, {"frase5"}}, {3, {"frase5"}}, {4, {"frase4", "frase5", "frase18"}}, {5, {}}}
+            {2, {"frase5"}}, {3, {"frase18"}}, {4, {"frase4", "frase5", "frase18"}}, {5, {}}}
         For Each formato As Integer In titulos.Keys
             Dim fichero As String = Path.Combine(Path.GetTempPath(), "fmt" & formato & Guid.NewGuid.ToString("N") & ".txt")
             Dim tablas As Form_verticesXYZ = Exportar(formato, fichero)
@@ -57,7 +57,8 @@ Public Class TablasTests
                     Assert.Contains(leeretiqueta("verticesXYZ", titulo), lineas)
                 Next
                 If formato = 5 Then Assert.Contains(lineas, Function(l) l.StartsWith("**      ZONE/DATUM:") AndAlso l.EndsWith(" 30 North/WGS84"))
-                If formato < 5 Then Assert.Contains(lineas, Function(l) l.Contains(Format(Val(CStr(tablas.gridVertices(1, 0).Value)), "0.000")))
+                If formato = 3 Then Assert.DoesNotContain(leeretiqueta("verticesXYZ", "frase5"), lineas)
+                If formato < 5 And formato <> 3 Then Assert.Contains(lineas, Function(l) l.Contains(Format(Val(CStr(tablas.gridVertices(1, 0).Value)), "0.000")))
             Finally
                 tablas.Close()
                 File.Delete(fichero)
