@@ -59,8 +59,11 @@ Public Class Form_vistaPerfil
     Private Sub Form_vistaPerfil_Resize(sender As System.Object, e As System.EventArgs) Handles MyBase.Resize
         ventaPerfil.Top = 36
         ventaPerfil.Left = 0
-        ventaPerfil.Height = Me.Height - ventaPerfil.Top
-        ventaPerfil.Width = Me.Width
+        ventaPerfil.Height = Me.ClientSize.Height - ventaPerfil.Top
+        ventaPerfil.Width = Me.ClientSize.Width
+        If comboVertices.SelectedIndex >= 0 AndAlso ventaPerfil.Width > 0 AndAlso ventaPerfil.Height > 0 Then
+            dibujar_Perfil()
+        End If
     End Sub
 
     Private Sub rut_leervalores()
@@ -149,7 +152,9 @@ Public Class Form_vistaPerfil
         '
         Dim bmpformaVistaPlanta As New Bitmap(ventaPerfil.Width, ventaPerfil.Height)
         Dim GrafirmaVistaPlanta As Graphics = Graphics.FromImage(bmpformaVistaPlanta)
+        Dim imagenAnterior As Image = ventaPerfil.Image
         ventaPerfil.Image = bmpformaVistaPlanta 'para que contenga la figura.
+        If imagenAnterior IsNot Nothing Then imagenAnterior.Dispose()
         '
         'CALCULOS ESCALA.
         Dim Xc As Double
@@ -377,8 +382,10 @@ Public Class Form_vistaPerfil
                SB, Str(Numtexto), CosLineaTextos, Y - 8)
             If Not (Y - (intervTextos) * escalaPerfil > 0) Then Exit Do
             Y = Y - (intervTextos) * escalaPerfil
-            Numtexto = Numtexto + 1
+            Numtexto = Numtexto + intervTextos
         Loop
+        GrafirmaVistaPlanta.Dispose()
+        SB.Dispose()
 
     End Sub
 
