@@ -22,6 +22,8 @@ Partial Module Modul_ejes
                 lineatxt = LineInput(numfichasc)
                 ' Blank lines jump to the loop end and skip every tag test.
                 If Trim(lineatxt) = "" Then GoTo sigue24
+            Else
+                Exit Do
             End If
 
             posicion = InStr(1, lineatxt, "<StartStation>", CompareMethod.Text)
@@ -33,7 +35,7 @@ Partial Module Modul_ejes
                 ' at the next "<". Each RXL value must close on the same line. The other tag
                 ' offsets follow the same rule.
                 posicion = posicion + 14
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     pkstr = pkstr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -44,7 +46,7 @@ Partial Module Modul_ejes
             posicion = InStr(1, lineatxt, "<StartAzimuth>", CompareMethod.Text)
             If posicion <> 0 Then
                 posicion = posicion + 14
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     azimutstr = azimutstr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -62,7 +64,7 @@ Partial Module Modul_ejes
 
                 posicion = InStr(1, lineatxt, "<North>", CompareMethod.Text)
                 posicion = posicion + 7
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     ystr = ystr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -71,7 +73,7 @@ Partial Module Modul_ejes
 
                 posicion = InStr(1, lineatxt, "<East>", CompareMethod.Text)
                 posicion = posicion + 6
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     xstr = xstr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -85,7 +87,7 @@ Partial Module Modul_ejes
 
             If posicion <> 0 Then
                 posicion = posicion + 11
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     direccionstr = direccionstr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -96,7 +98,7 @@ Partial Module Modul_ejes
             posicion = InStr(1, lineatxt, "<Length>", CompareMethod.Text)
             If posicion <> 0 Then
                 posicion = posicion + 8
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     longitudstr = longitudstr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -108,7 +110,7 @@ Partial Module Modul_ejes
             posicion = InStr(1, lineatxt, "<Radius>", CompareMethod.Text)
             If posicion <> 0 Then
                 posicion = posicion + 8
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     radistr = radistr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -120,7 +122,7 @@ Partial Module Modul_ejes
 
             If posicion <> 0 Then
                 posicion = posicion + 12
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     pkendstr = pkendstr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -131,7 +133,7 @@ Partial Module Modul_ejes
             posicion = InStr(1, lineatxt, "<EndAzimuth>", CompareMethod.Text)
             If posicion <> 0 Then
                 posicion = posicion + 12
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     azimutsalidastr = azimutsalidastr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -147,7 +149,7 @@ Partial Module Modul_ejes
 
                 posicion = InStr(1, lineatxt, "<North>", CompareMethod.Text)
                 posicion = posicion + 7
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     yendstr = yendstr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
@@ -156,7 +158,7 @@ Partial Module Modul_ejes
 
                 posicion = InStr(1, lineatxt, "<East>", CompareMethod.Text)
                 posicion = posicion + 6
-                Do While Not (Mid(lineatxt, posicion, 1) = "<")
+                Do While Not (Mid(lineatxt, posicion, 1) = "<") And posicion <= Len(lineatxt)
                     xendstr = xendstr & Mid(lineatxt, posicion, 1)
                     posicion = posicion + 1
                 Loop
