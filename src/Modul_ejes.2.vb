@@ -287,6 +287,7 @@ continua:
         FileOpen(mar, nomEje, OpenMode.Input)
         longfich = Len(elemento)
         lienzo = FreeFile()
+        Try
         'open intermedio for read and write
         FileOpen(lienzo, directorio & "\intermedio.eje", OpenMode.Random, OpenAccess.ReadWrite, , longfich)
         elemento.ppk = 9
@@ -333,6 +334,7 @@ continua:
                 Next i
             End If
             If longitud = 0 Then Continue Do
+            For i = 1 To 10 : anterior(i) = "" : Next
             j = 1
             punto = 0
             'segun j=comienzo de la frase longitud es el ultimo caracter (longtud=len(renglon)
@@ -520,7 +522,9 @@ salida:
                 alisteje.Add(elementoeje)
             Next i
         End If
+        Finally
         FileClose(mar)
         FileClose(lienzo)
+        End Try
     End Sub
 End Module
