@@ -74,7 +74,7 @@ Partial Module Modul_ejes
             Dim z As Integer
             z = 0
 
-            Do
+            Do While Not EOF(intfich)
 
                 linea_completa = LineInput(intfich)
                 ' Lines starting with # are skipped. An empty line ends reading, even before the
@@ -86,6 +86,7 @@ Partial Module Modul_ejes
                     N = Len(linea_completa)
                     If N = 0 Then Exit Do
 
+                    Array.Clear(vec, 0, vec.Length)
                     k2 = 1
                     i = 0
                     cadena_util = ""
@@ -202,7 +203,7 @@ loop0:
                         xdecir = param2
                     End If
                 End If
-            Loop Until EOF(intfich)
+            Loop
             ' Without a type 0 line, a closing record is appended at the last station plus its
             ' length, with every other field zero. Station 1200 with length 150 gives 1350.
             If exacto <> 1 Then
@@ -480,10 +481,10 @@ empezar:
 seguir1:
 
 
-                ' Inside the section, each pass reads a new line and jumps back without checking
-                ' EOF. The section must therefore end with "</HorizontalElements", or LineInput
-                ' fails at the end of the file.
-                If enelementos = True Then
+                ' Inside the section, each pass reads a new line and jumps back while lines remain.
+                ' The section ends with "</HorizontalElements", or reading stops at the end of the
+                ' file.
+                If enelementos = True AndAlso Not EOF(intfich) Then
                     linea_completa = LineInput(intfich)
 
                     If InStr(1, linea_completa, "HorizontalLine", CompareMethod.Text) Then
