@@ -38,6 +38,7 @@ Partial Module Modul_ejes
         ' one regismedioplanta. Both readers use this same file name under the startup folder.
         FileOpen(I1, curso & "\intermedio.eje", OpenMode.Random, _
         OpenAccess.ReadWrite, , anchoregistro)
+        Try
         ''Registro 2 para que el numero coincida con el i del bucle
         elveje.ppk = 9
         ' The first data record is written at 4, because sc starts at 3 and is raised before every
@@ -268,7 +269,7 @@ sigue2:     Loop
                          / (radio2 - radio3)
                         parametroclot = Sqrt(Xfinal * radio2)
                     End If
-                    If radio < x Then
+                    If Abs(radio) < Abs(x) Then
                         radio2 = Abs(x)
                         radio3 = Abs(radio)
                         Xfinal = (longitud * radio3) _
@@ -325,7 +326,6 @@ sigue3:
                 longitud = elveje.plongi
                 tipoinicial = elveje.ptipo
                 If i <> sc And longitud = 0 Then
-                    Stop
                     FileGet(I1, elveje, i + 1)
                     pk1 = elveje.ppk
                     longitud = pk1 - pk
@@ -333,7 +333,7 @@ sigue3:
                     elveje.plongi = longitud
                     FilePut(I1, elveje, i)
 
-                    GoTo sigue3
+                    If longitud <> 0 Then GoTo sigue3
                 End If
 
                 ' The last record only marks where the alignment ends, so its length and type are
@@ -370,6 +370,10 @@ sigue3:
         FileClose(ficheros)
         ficheros1(0) = I1
         FileClose(ficheros1)
+        Catch
+            FileClose(numero, I1)
+            Throw
+        End Try
     End Sub
     ''----------------------------------------------------------------------------
     Private Sub entra_planta_HTRAZADO(ByVal nomEjetot As String, _
