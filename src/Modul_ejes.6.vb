@@ -321,6 +321,7 @@ final1:
         j = FreeFile()
 
         FileOpen(j, accesorio + "\" + "intermedio.eje", OpenMode.Random, OpenAccess.ReadWrite, , regisac)
+        Try
 
 
         arregismedioplanta.ppk = 9.0
@@ -331,8 +332,8 @@ final1:
 
         ininom = False
 
-        ' karr is cleared only once. A line with fewer than seven tokens keeps the remaining
-        ' values of the previous line. A line with more than nine tokens raises an index error.
+        ' karr is cleared again before each line is parsed, so missing tokens read as empty.
+        ' A line with more than nine tokens raises an index error.
         For k1 = 1 To 9
             karr(k1) = ""
         Next
@@ -356,6 +357,9 @@ final1:
 
             If ininom = True Then
                 'lectura de bloque
+                For k1 = 1 To 9
+                    karr(k1) = ""
+                Next
                 hasta = 1
                 numchar = 0
                 nom = ""
@@ -610,8 +614,10 @@ final1:
             Next
 
         End If
-        FileClose(n)
-        FileClose(j)
+        Finally
+            FileClose(n)
+            FileClose(j)
+        End Try
 
 
     End Sub
