@@ -429,8 +429,8 @@ Partial Module Modul_ejes
 
                         elementomedio1.ptipo = 3
                         FilePut(intermed1, elementomedio1, registro1)
-                        pkani = Val(coorY)
-                        longitud1 = Val(cadena)
+                        pkani = lo
+                        longitud1 = longi
                         tipoant = 3
                         Radio1 = Val(cadena1)
 
@@ -519,6 +519,19 @@ Partial Module Modul_ejes
                         End If
                         If unidadesAZ = "centesimal" Then
                             an = Val(acimutfinal)
+                        End If
+                        If unidadesAZ = "NOcentesimal" Then
+                            an = Val(acimutfinal)
+                            nuevoaz0 = an * (200 / 180)
+                            nuevoaz0 = nuevoaz0 - 400.0#
+                            If nuevoaz0 < 0 Then
+                                nuevoaz0 = -nuevoaz0
+                            End If
+                            nuevoaz0 = nuevoaz0 + 100.0#
+                            If nuevoaz0 > 400 Then
+                                nuevoaz0 = nuevoaz0 - 400.0#
+                            End If
+                            an = nuevoaz0
                         End If
 
                         ' After a straight, the closing azimuth is that straight's own azimuth.
