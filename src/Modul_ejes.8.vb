@@ -114,6 +114,7 @@ Partial Module Modul_ejes
                 X1 = 0 : Y1 = RA : X2 = proxactual : Y2 = proyactual : Var = 0 : PK = 0 : rcur = 100
                 analiza_recta(X1, X2, Y2, Y1, rcur, Xpaso, Ypaso, Zpaso)
                 xp1 = Xpaso : yp1 = Ypaso
+                If proxactual = xp1 Then xp1 += 0.001
                 m13 = (proyactual - yp1) / (proxactual - xp1)
                 n13 = (proxactual * yp1 - xp1 * proyactual) / (proxactual - xp1)
                 RA = razdespues + 100
@@ -121,6 +122,7 @@ Partial Module Modul_ejes
                 X1 = 0 : Y1 = RA : X2 = proxdespues : Y2 = proydespues : Var = 0 : PK = 0 : rcur = 100
                 analiza_recta(X1, X2, Y2, Y1, rcur, Xpaso, Ypaso, Zpaso)
                 xp1 = Xpaso : yp1 = Ypaso
+                If proxdespues = xp1 Then xp1 += 0.001
                 m23 = (proydespues - yp1) / (proxdespues - xp1)
                 n23 = (proxdespues * yp1 - xp1 * proydespues) / (proxdespues - xp1)
                 ' The clothoid centre is the crossing of its two end normals. Equal end azimuths
