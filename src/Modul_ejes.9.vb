@@ -43,9 +43,9 @@ Partial Module Modul_ejes
                 ' 15 and "1250.00" is copied.
                 pos = pos + 14
 
-                ' Copies characters up to the next "<". The value must be followed by a closing
-                ' tag on the same line.
-                Do Until Mid(linea, pos, 1) = "<"
+                ' Copies characters up to the next "<" or the end of the line. The value must be
+                ' followed by a closing tag on the same line.
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     pkstr = pkstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -57,7 +57,7 @@ Partial Module Modul_ejes
 
                 pos = pos + 14
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     azimutstr = azimutstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -78,7 +78,7 @@ Partial Module Modul_ejes
                 ' 7 is the length of "<North>".
                 pos = pos + 7
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     ystr = ystr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -91,7 +91,7 @@ Partial Module Modul_ejes
 
                 ' 6 is the length of "<East>".
                 pos = pos + 6
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     xstr = xstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -112,7 +112,7 @@ Partial Module Modul_ejes
                 ' "120.5".
                 pos = pos + 8
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     longitudstr = longitudstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -126,7 +126,7 @@ Partial Module Modul_ejes
                 ' 12 is the length of both "<EndStation>" and "<EndAzimuth>".
                 pos = pos + 12
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     pkendstr = pkendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -138,7 +138,7 @@ Partial Module Modul_ejes
 
                 pos = pos + 12
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     azimutsalidastr = azimutsalidastr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -158,7 +158,7 @@ Partial Module Modul_ejes
 
                 pos = pos + 7
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     yendstr = yendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -170,7 +170,7 @@ Partial Module Modul_ejes
                 pos = InStr(1, linea, "<East>", CompareMethod.Text)
 
                 pos = pos + 6
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     xendstr = xendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -188,6 +188,7 @@ Partial Module Modul_ejes
             If pos <> 0 Then
                 Exit Do
             End If
+            If EOF(numfichasc) Then Exit Do
 siguiente1:
         Loop
 
@@ -225,7 +226,7 @@ siguiente1:
 
                 pos = pos + 14
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     pkstr = pkstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -237,7 +238,7 @@ siguiente1:
 
                 pos = pos + 14
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     azimutstr = azimutstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -254,7 +255,7 @@ siguiente1:
 
                 pos = pos + 7
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     ystr = ystr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -266,7 +267,7 @@ siguiente1:
                 pos = InStr(1, linea, "<East>", CompareMethod.Text)
 
                 pos = pos + 6
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     xstr = xstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -284,7 +285,7 @@ siguiente1:
                 ' 11 is the length of both "<Direction>" and "<EndRadius>".
                 pos = pos + 11
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     direccionstr = direccionstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -296,7 +297,7 @@ siguiente1:
 
                 pos = pos + 8
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     longitudstr = longitudstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -309,7 +310,7 @@ siguiente1:
 
                 pos = pos + 11
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     radistr = radistr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -321,7 +322,7 @@ siguiente1:
 
                 pos = pos + 12
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     pkendstr = pkendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -333,7 +334,7 @@ siguiente1:
 
                 pos = pos + 12
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     azimutsalidastr = azimutsalidastr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -351,7 +352,7 @@ siguiente1:
 
                 pos = pos + 7
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     yendstr = yendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -363,7 +364,7 @@ siguiente1:
                 pos = InStr(1, linea, "<East>", CompareMethod.Text)
 
                 pos = pos + 6
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     xendstr = xendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -381,6 +382,7 @@ siguiente1:
             If pos <> 0 Then
                 Exit Do
             End If
+            If EOF(numfichasc) Then Exit Do
 siguiente2:
         Loop
 
@@ -417,7 +419,7 @@ siguiente2:
 
                 pos = pos + 14
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     pkstr = pkstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -429,7 +431,7 @@ siguiente2:
 
                 pos = pos + 14
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     azimutstr = azimutstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -446,7 +448,7 @@ siguiente2:
 
                 pos = pos + 7
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     ystr = ystr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -458,7 +460,7 @@ siguiente2:
                 pos = InStr(1, linea, "<East>", CompareMethod.Text)
 
                 pos = pos + 6
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     xstr = xstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -475,7 +477,7 @@ siguiente2:
 
                 pos = pos + 11
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     direccionstr = direccionstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -487,7 +489,7 @@ siguiente2:
 
                 pos = pos + 8
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     longitudstr = longitudstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -502,7 +504,7 @@ siguiente2:
                 ' 13 is the length of "<StartRadius>".
                 pos = pos + 13
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     radistr = radistr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -515,7 +517,7 @@ siguiente2:
 
                 pos = pos + 12
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     pkendstr = pkendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -527,7 +529,7 @@ siguiente2:
 
                 pos = pos + 12
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     azimutsalidastr = azimutsalidastr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -545,7 +547,7 @@ siguiente2:
 
                 pos = pos + 7
 
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     yendstr = yendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -557,7 +559,7 @@ siguiente2:
                 pos = InStr(1, linea, "<East>", CompareMethod.Text)
 
                 pos = pos + 6
-                Do Until Mid(linea, pos, 1) = "<"
+                Do Until Mid(linea, pos, 1) = "<" Or pos > Len(linea)
                     xendstr = xendstr & Mid(linea, pos, 1)
                     pos = pos + 1
                 Loop
@@ -573,6 +575,7 @@ siguiente2:
             If pos <> 0 Then
                 Exit Do
             End If
+            If EOF(numfichasc) Then Exit Do
 siguiente1:
         Loop
 
