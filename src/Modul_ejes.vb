@@ -306,7 +306,7 @@ Siguipar:
             ' When a spiral is the last element, the record after it is the type 0 end point, so a
             ' neighbour is assumed instead: after a straight, an arc of the spiral's own radius;
             ' after an arc, a straight.
-            If a = filainv - 1 And tipo = 3 Then
+            If (a = filainv - 1 Or tipo2 = 0) And tipo = 3 Then
                 If tipo1 = 1 Then
                     tipo2 = 2
                     radio2 = radioact
