@@ -526,6 +526,7 @@ Partial Module Modul_graficos
                 conversion_coordenadas(Xp1, Yp1, al, ax)
                 nuevoDrawRotatedText(g, tipofuente, sizefuente, brush1, n2, al, ax, Azimut2)
             Next ii
+            brush1.Dispose()
         End If
 
         If oProyecto.eje_verPKmaestro Then
@@ -673,6 +674,7 @@ siguiente:
                 PK1 = PK1 + intervalomaestro
                 If PK1 < PKfin Then GoTo buscar
             End If
+            brush1M.Dispose()
         End If
 
     End Sub
@@ -721,6 +723,7 @@ siguiente:
         pinta_recta3(g, cx, cy - DX - 4, cx + 10, cy + DX, 1, 3, colorN, 255)
         pinta_recta3(g, cx - 10, cy + DX, cx + 10, cy + DX, 1, 3, colorN, 255)
         nuevoDrawRotatedText(g, "Arial", DY, brush1, "N", cx - DY * 0.7, cy - DX - 20, 0)
+        brush1.Dispose()
 
         ' Applies the inverse steps in the same order so that g returns to its previous transform.
         ' Drawing done after this would otherwise be rotated about the arrow.
