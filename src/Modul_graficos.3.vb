@@ -498,10 +498,11 @@ Partial Module Modul_graficos
 
         ' If any endpoint lies beyond 982,000,000 in either direction, the whole line is skipped
         ' rather than clipped.
-        If x1 > 982000000 Or x2 > 982000000 Or y1 > 982000000 Or y2 > 982000000 Then Exit Sub
-        If x1 < -982000000 Or x2 < -982000000 Or y1 < -982000000 Or y2 < -982000000 Then Exit Sub
+        If x1 > 982000000 Or x2 > 982000000 Or y1 > 982000000 Or y2 > 982000000 Then bpen.Dispose() : Exit Sub
+        If x1 < -982000000 Or x2 < -982000000 Or y1 < -982000000 Or y2 < -982000000 Then bpen.Dispose() : Exit Sub
 
         gggdibu.DrawLine(bpen, x1, y1, x2, y2)
+        bpen.Dispose()
 
     End Sub
 
@@ -529,6 +530,7 @@ Partial Module Modul_graficos
             gr.FillRectangle(myBrush, x1, y1, largo, ancho)
             gr.DrawRectangle(pensilla2, x1, y1, largo, ancho)
         End If
+        pensilla.Dispose() : pensilla1.Dispose() : pensilla2.Dispose() : myBrush.Dispose()
 
     End Sub
 
@@ -564,6 +566,7 @@ Partial Module Modul_graficos
             gr.FillRectangle(myBrush, x1 - largo / 2, y1 - ancho / 2, largo, ancho)
             gr.DrawRectangle(pensilla2, x1 - largo / 2, y1 - ancho / 2, largo, ancho)
         End If
+        pensilla.Dispose() : pensilla1.Dispose() : pensilla2.Dispose() : myBrush.Dispose()
         gr.TranslateTransform(-x11#, -y11#, Drawing2D.MatrixOrder.Append)
         gr.RotateTransform(-orientacion_grados, Drawing.Drawing2D.MatrixOrder.Append)
         gr.TranslateTransform(x11#, y11#, Drawing2D.MatrixOrder.Append)
@@ -597,6 +600,7 @@ Partial Module Modul_graficos
             gr.FillRectangle(myBrush, x1 - largo / 2, y1 - ancho / 2, largo, ancho)
             gr.DrawRectangle(pensilla, x1 - largo / 2, y1 - ancho / 2, largo, ancho)
         End If
+        pensilla.Dispose() : pensilla1.Dispose() : pensilla2.Dispose() : myBrush.Dispose()
 
         gr.TranslateTransform(-x11#, -y11#, Drawing2D.MatrixOrder.Append)
         gr.RotateTransform(-orientacion_grados, Drawing.Drawing2D.MatrixOrder.Append)
@@ -623,6 +627,7 @@ Partial Module Modul_graficos
         ' The hint stays set on gr after return and affects later text.
         gr.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
         gr.DrawString(txt, myfont, the_brush, x, y, stf)
+        stf.Dispose() : myfont.Dispose() : yourfont.Dispose()
 
         gr.TranslateTransform(0 - x, 0 - y, Drawing2D.MatrixOrder.Append)
         gr.RotateTransform(-angle_degrees, Drawing.Drawing2D.MatrixOrder.Append)
@@ -660,6 +665,7 @@ Partial Module Modul_graficos
 
         gr.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
         gr.DrawString(txt, myfont, the_brush, x, y, stf)
+        stf.Dispose() : myfont.Dispose()
 
         gr.TranslateTransform(0 - x, 0 - y, Drawing2D.MatrixOrder.Append)
         gr.RotateTransform(-angle_degrees, Drawing.Drawing2D.MatrixOrder.Append)
@@ -681,6 +687,7 @@ Partial Module Modul_graficos
 
         gr.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
         gr.DrawString(txt, myfont, the_brush, x, y, stf)
+        stf.Dispose() : myfont.Dispose()
 
     End Sub
 End Module
