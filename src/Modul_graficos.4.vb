@@ -11,8 +11,7 @@ Partial Module Modul_graficos
     Public Sub pinta_circulo3(ByVal gggdibu As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal radio As Single, ByVal tipolinea As Integer, ByVal grosor As Integer, ByVal color As Color, ByVal visibilidad As Integer)
         Dim A, B, xcuadro, ycuadro As Single
         Dim dashValues(3) As Single
-        Dim lapiz As New Pen(Color.FromArgb(visibilidad, color), grosor)
-        Dim brocha As New SolidBrush(Color.FromArgb(visibilidad, color))
+        Using lapiz As New Pen(Color.FromArgb(visibilidad, color), grosor), brocha As New SolidBrush(Color.FromArgb(visibilidad, color))
         ' distinto tipo de lapices
         If tipolinea = 2 Then
             ' GDI+ scales dash and gap lengths by the pen width.
@@ -57,11 +56,12 @@ Partial Module Modul_graficos
         Else
             gggdibu.FillEllipse(brocha, xcuadro, ycuadro, B, A)
         End If
+        End Using
     End Sub
     'dibuja cuadro, especificar angulo rotacion xq drawrectangle no admite rotaciones
     Public Sub pinta_cuadro3(ByVal gggdibu As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal ancho As Single, ByVal alto As Single, ByVal tipolinea As Integer, ByVal grosor As Integer, ByVal color As Color, ByVal visibilidad As Integer)
         Dim dashValues(3) As Single
-        Dim lapiz As New Pen(Color.FromArgb(visibilidad, color), grosor)
+        Using lapiz As New Pen(Color.FromArgb(visibilidad, color), grosor)
         ' Any tipolinea other than 2 to 5 keeps the pen's default solid style.
         If tipolinea = 1 Then
             lapiz.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
@@ -108,6 +108,7 @@ Partial Module Modul_graficos
         ' The rectangle is drawn from its top-left corner x1, y1, and no rotation is applied here.
         gggdibu.DrawRectangle(lapiz, x1, y1, ancho, alto)
         Exit Sub
+        End Using
 
     End Sub
     Public Sub conversion_coordenadas(ByVal xx1 As Double, ByVal yy1 As Double, ByRef xextremo1 As Double, ByRef yextremo1 As Double)
