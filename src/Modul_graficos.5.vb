@@ -59,6 +59,9 @@ Partial Module Modul_graficos
 						Do While Not EOF(noent)
 							codigo = LineInput(noent)
 							texto = LineInput(noent)
+							If Trim(codigo) = "2" And texto = "ENTITIES" Then
+								GoTo 10
+							End If
 							' Only the LAYER table is read; other tables are read past until the
 							' ENTITIES section marker appears.
 							If Trim(codigo) = "2" And texto = "LAYER" Then
@@ -117,6 +120,7 @@ Partial Module Modul_graficos
 					codigo = LineInput(noent)
 					texto = LineInput(noent)
 15:
+					regisfondotemp.ftipoori = ""
 					' ENDSEC of the entity section ends the load. The rest of the file is not
 					' read.
 					If Trim(codigo) = "0" And texto = "ENDSEC" Then
@@ -166,7 +170,7 @@ Partial Module Modul_graficos
 								Do While Not EOF(noent)
 									codigo = LineInput(noent)
 									texto = LineInput(noent)
-									If Trim(codigo) = "0" And texto = "SEQEND" Then
+									If Trim(codigo) = "0" And texto = "SEQEND" And primvert Then
 										GoTo 10
 									End If
 									If Trim(codigo) = "62" Then
@@ -282,7 +286,7 @@ Partial Module Modul_graficos
 								' Width times 10: a width of 0.5 is stored as 5.
 								pgrosor = Val(texto) * 10
 							End If
-							' A flag value of 1 marks a closed outline.
+							' The 1 bit of the flag marks a closed outline.
 							If Trim(codigo) = "70" Then
 								tipovertice = CInt(Val(texto))
 							End If
@@ -342,12 +346,12 @@ Partial Module Modul_graficos
 										px2 = Val(texto)
 										GoTo 525
 									End If
-									' A segment is written after each later vertex's y. Code 42 is
-									' passed over, so bulged spans come out as straight lines.
+									' A segment is written after each later vertex's y. Any other code,
+									' 42 among them, is passed over, so bulged spans come out straight.
 									If Trim(codigo) = "20" Then
 										py2 = Val(texto)
 									End If
-									If Trim(codigo) = "42" Then
+									If Trim(codigo) <> "20" Then
 										GoTo 525
 									End If
 									conteo = conteo + 1
@@ -372,7 +376,7 @@ Partial Module Modul_graficos
 									' first point. The closing segment keeps the z values of the
 									' segment before it.
 									If conteo = nvert Then
-										If tipovertice = 1 Then
+										If (tipovertice And 1) = 1 Then
 											regisfondotemp.factivado = True
 											regisfondotemp.ftipo = "recta"
 											regisfondotemp.fx1 = px1
@@ -734,6 +738,7 @@ Partial Module Modul_graficos
 9000:
 		errnum = Err.Number
 		errormsj = Err.Description
+		FileClose(noent)
 		mensaje(errormsj, "A", "", respuesta)
 	End Sub
 End Module

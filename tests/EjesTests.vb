@@ -200,7 +200,7 @@ Public Class EjesTests
         Dim fondeado As String = Path.Combine(Path.GetTempPath(), "fondeado" & Guid.NewGuid.ToString("N") & ".txt")
         File.WriteAllLines(dxf, {"0", "SECTION", "2", "ENTITIES",
                                  "0", "LINE", "8", "MUELLE", "10", "0", "20", "0", "11", "250", "21", "50",
-                                 "0", "LWPOLYLINE", "8", "MUELLE", "90", "3", "70", "0", "10", "0", "20", "10", "10", "20", "20", "10", "10", "40", "20", "30",
+                                 "0", "LWPOLYLINE", "8", "MUELLE", "90", "3", "70", "129", "10", "0", "20", "10", "10", "20", "20", "10", "40", "1", "41", "1", "10", "40", "20", "30",
                                  "0", "TEXT", "8", "TEXTOS", "10", "5", "20", "5", "40", "2", "1", "Dique",
                                  "0", "CIRCLE", "8", "MUELLE", "10", "200", "20", "300", "40", "7.5",
                                  "0", "ENDSEC", "0", "EOF"})
@@ -215,6 +215,8 @@ Public Class EjesTests
             Dim tipos As List(Of String) = alist1.Cast(Of regisfondo).Select(Function(r) Trim(r.ftipo)).ToList()
             Assert.Contains("recta", tipos)
             Assert.Contains("texto", tipos)
+            ' la línea y la polilínea cerrada (bit 1 de 70) de tres vértices: 1 + 3 tramos; 40 y 41 no añaden tramos
+            Assert.Equal(4, tipos.Where(Function(t) t = "recta").Count())
             ' la última entidad antes de ENDSEC también se carga
             Dim circulo As regisfondo = alist1.Cast(Of regisfondo).Single(Function(r) Trim(r.ftipo) = "circulo")
             Assert.Equal(7.5, circulo.fx2)
