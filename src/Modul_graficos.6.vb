@@ -266,6 +266,7 @@ Partial Module Modul_graficos
         For Nfondo = 0 To alist.Count - 1
             oReg = CType(alist(Nfondo), regisfondo)
             fcolor = oReg.fnumcolor
+            colorVB = 0
             ' fcolor is an Integer passed to a ByRef Double parameter. It is copied in and copied
             ' back, and this direction never changes it.
             rut_equivalencia_colores(TipoConver, fcolor, colorVB)
