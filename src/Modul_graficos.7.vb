@@ -63,6 +63,7 @@ Partial Module Modul_graficos
                 If existe_punto = True Then
                     conversion_coordenadas(cx2, cy2, cx1, cy1)
                     If pto_buscado2 = "puntosImport" Or pto_buscado2 = "puntosGPS" Then
+                        oMov.cuadrocapturaactivo = False
                         oMov.xextremo1circulocaptura = cx1
                         oMov.yextremo1circulocaptura = cy1
                         oMov.radiocirculocaptura = 6
@@ -75,6 +76,7 @@ Partial Module Modul_graficos
                     ' This is a prefix match, so every kind whose name starts with "fondo" gets
                     ' the square marker.
                     If Mid(pto_buscado2, 1, 5) = "fondo" Then
+                        oMov.circulocapturaactivo = False
                         ' The 12 px square is offset by half its side, so it is centred on the
                         ' point, like the radius 6 circle used for imported and GPS points.
                         oMov.xextremo1cuadrocaptura = cx1 - 6
@@ -97,6 +99,8 @@ Partial Module Modul_graficos
                     oMov.dibujar_Moviles()
                 End If
             End If
+            penloriginal.Dispose()
+            penlrojo.Dispose()
         End If
         If accionmom = 2012 Then
             Dim penloriginal As New Pen(Color.Orange, 1)
@@ -108,6 +112,7 @@ Partial Module Modul_graficos
                 If existe_punto = True Then
                     conversion_coordenadas(cx2, cy2, cx1, cy1)
                     If pto_buscado2 = "puntosImport" Or pto_buscado2 = "puntosGPS" Then
+                        oMov.cuadrocapturaactivo = False
                         oMov.xextremo1circulocaptura = cx1
                         oMov.yextremo1circulocaptura = cy1
                         oMov.radiocirculocaptura = 6
@@ -118,6 +123,7 @@ Partial Module Modul_graficos
                         oMov.dibujar_Moviles()
                     End If
                     If Mid(pto_buscado2, 1, 5) = "fondo" Then
+                        oMov.circulocapturaactivo = False
                         oMov.xextremo1cuadrocaptura = cx1 - 6
                         oMov.yextremo1cuadrocaptura = cy1 - 6
                         oMov.anchuracuadrocaptura = 12
@@ -166,6 +172,8 @@ Partial Module Modul_graficos
             Form1.ToolInfo2.Text = Format(dy, "0.000") & " m"
             Form1.ToolInfo3.Text = Format(angulocentesimaltotal, "0.000") & " " & "º"
             Form1.ToolInfo4.Text = Format(DISTANCIATOTAL, "0.000") & " " & "m"
+            penloriginal.Dispose()
+            penlrojo.Dispose()
 
             ' A Double compared with Nothing is compared with 0, so the label is only moved and
             ' shown once the two ends are apart.
@@ -192,6 +200,7 @@ Partial Module Modul_graficos
                 If existe_punto = True Then
                     conversion_coordenadas(cx2, cy2, cx1, cy1)
                     If pto_buscado2 = "puntosImport" Or pto_buscado2 = "puntosGPS" Then
+                        oMov.cuadrocapturaactivo = False
                         oMov.xextremo1circulocaptura = cx1
                         oMov.yextremo1circulocaptura = cy1
                         oMov.radiocirculocaptura = 6
@@ -202,6 +211,7 @@ Partial Module Modul_graficos
                         oMov.dibujar_Moviles()
                     End If
                     If Mid(pto_buscado2, 1, 5) = "fondo" Then
+                        oMov.circulocapturaactivo = False
                         oMov.xextremo1cuadrocaptura = cx1 - 6
                         oMov.yextremo1cuadrocaptura = cy1 - 6
                         oMov.anchuracuadrocaptura = 12
@@ -224,6 +234,7 @@ Partial Module Modul_graficos
                     oMov.dibujar_Moviles()
                     Form1.dinamicDist.Visible = False
                 End If
+                penlrojo.Dispose()
             End If
         End If
     End Sub
