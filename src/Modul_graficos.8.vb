@@ -386,9 +386,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         If 0 <= Math.Round(xcorte, 2) + tolerancia And Math.Round(xcorte, 2) - tolerancia <= 0 And _
             0 <= Math.Round(ycorte, 2) + tolerancia And Math.Round(ycorte, 2) <= Form1.ventaplan.Height Then
 
-            intptosenmarco = intptosenmarco + 1
-            matrizcortes(intptosenmarco, 1) = xcorte
-            matrizcortes(intptosenmarco, 2) = ycorte
+            rut_anadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
 
         End If
 
@@ -400,9 +398,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         If 0 <= Math.Round(xcorte, 2) + tolerancia And Math.Round(xcorte, 2) <= Form1.ventaplan.Width And _
             Form1.ventaplan.Height <= Math.Round(ycorte, 2) And Math.Round(ycorte, 2) <= Form1.ventaplan.Height Then
 
-            intptosenmarco = intptosenmarco + 1
-            matrizcortes(intptosenmarco, 1) = xcorte
-            matrizcortes(intptosenmarco, 2) = ycorte
+            rut_anadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
 
         End If
 
@@ -414,9 +410,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         If Form1.ventaplan.Width <= Math.Round(xcorte, 2) And Math.Round(xcorte, 2) <= Form1.ventaplan.Width And _
             0 <= Math.Round(ycorte, 2) And Math.Round(ycorte, 2) <= Form1.ventaplan.Height Then
 
-            intptosenmarco = intptosenmarco + 1
-            matrizcortes(intptosenmarco, 1) = xcorte
-            matrizcortes(intptosenmarco, 2) = ycorte
+            rut_anadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
 
         End If
 
@@ -429,9 +423,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         If 0 <= Math.Round(xcorte, 2) + tolerancia And Math.Round(xcorte, 2) <= Form1.ventaplan.Width And _
             0 <= Math.Round(ycorte, 2) + tolerancia And Math.Round(ycorte, 2) - tolerancia <= 0 Then
 
-            intptosenmarco = intptosenmarco + 1
-            matrizcortes(intptosenmarco, 1) = xcorte
-            matrizcortes(intptosenmarco, 2) = ycorte
+            rut_anadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
 
         End If
 
@@ -443,6 +435,18 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         xcorte2 = matrizcortes(2, 1)
         ycorte2 = matrizcortes(2, 2)
 
+
+    End Sub
+    Private Sub rut_anadirCorte(ByVal matrizcortes(,) As Double, ByRef intptosenmarco As Integer, _
+        ByVal xcorte As Double, ByVal ycorte As Double, ByVal tolerancia As Double)
+
+        If intptosenmarco >= 2 Then Exit Sub
+        If intptosenmarco = 1 AndAlso Math.Abs(xcorte - matrizcortes(1, 1)) <= tolerancia AndAlso _
+            Math.Abs(ycorte - matrizcortes(1, 2)) <= tolerancia Then Exit Sub
+
+        intptosenmarco = intptosenmarco + 1
+        matrizcortes(intptosenmarco, 1) = xcorte
+        matrizcortes(intptosenmarco, 2) = ycorte
 
     End Sub
     ''' <summary>
