@@ -155,9 +155,9 @@ Partial Module Modul_graficos
                     ' stored.
                     miPKinicio = Round(miPKinicio, 6)
 
-                    ' Both comparisons are strict, so a marker falling exactly on an element
-                    ' boundary or on the first chainage matches no element and is not stored.
-                    If miPKinicio < mir And mir < miPKsig Then
+                    ' The start is inclusive and the end strict, so a marker on an element
+                    ' boundary is stored once, by the element that starts there.
+                    If miPKinicio <= mir And mir < miPKsig Then
                         ' analizar caso de recta
                         If itipo = 1 Then
                             ' Zero-length elements are skipped, so they never receive a marker.
@@ -243,6 +243,8 @@ Partial Module Modul_graficos
                                 If itipoA = 1 Then mitipo = "recta"
                                 If itipoA = 2 Then mitipo = "arco"
                                 If itipoA = 3 Then mitipo = "clotoide"
+                            Else
+                                mitipo = ""
                             End If
 
                             'obtener el tipo del pk -BBB- ´para ello incrementamos en +1 ww

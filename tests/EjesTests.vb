@@ -69,6 +69,8 @@ Public Class EjesTests
             ' una marca cada 10 m a lo largo de la recta, con su punto
             Assert.InRange(numsecmentosPKeje, 9, 11)
             Assert.Equal(1030, matdibupla(Enumerable.Range(1, numsecmentosPKeje).First(Function(i) matdibupla(i, 0) = 50), 1), 3)
+            ' el PK 0, inicio del elemento, también lleva su marca
+            Assert.Contains(Enumerable.Range(1, numsecmentosPKeje), Function(i) matdibupla(i, 0) = 0)
         Finally
             File.Delete(fichero)
             Quitar()
