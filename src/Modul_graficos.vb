@@ -410,7 +410,7 @@ Partial Module Modul_graficos
             If incx > 1000 Then
                 incx = Fix(incx / 1000)
                 incx *= 1000
-            ElseIf incx < 1000 And incx >= 100 Then
+            ElseIf incx <= 1000 And incx >= 100 Then
                 If incx < 130 Then
                     incx = 100
                 End If
@@ -476,6 +476,7 @@ Partial Module Modul_graficos
                     incx = 0.1
                 End If
             Else
+                brocha.Dispose()
                 Exit Sub
             End If
             ' The first line is truncated to a multiple of the step and backed off three steps, so
@@ -491,6 +492,10 @@ Partial Module Modul_graficos
             incy = incx
 
         Else
+            If oProyecto.grid_lineasfijas = 0 Or oProyecto.grid_lineasintervalo <= 0 Then
+                brocha.Dispose()
+                Exit Sub
+            End If
             If oProyecto.grid_lineasfijas <> 0 Then
 
                 pasox = oProyecto.grid_lineasintervalo
@@ -549,6 +554,7 @@ Partial Module Modul_graficos
             End If
         Loop
         angulogiroRad = angulogiroRad - 0.000001
+        brocha.Dispose()
     End Sub
     Private Sub dibuja_trazos_fondo(ByVal alist As ArrayList, ByVal visibilidadfondo As Integer, ByVal modocolor As Integer, _
                                     ByVal colortrazofijo As Double, ByVal vertexto As Boolean)
@@ -709,6 +715,8 @@ Partial Module Modul_graficos
                 If vertexto = True And ftipo = "texto_cota" Then
                     conversion_coordenadas(fx1, fy1, fx2, fy2, cxmin, cymin, cxmax, cymax)
                     ftexto = "_ " + ftexto
+                    angulogir = frotacion
+                    imagen_angul(angulogir, angulo)
                     If cxmin > 0 And cxmin < Form1.ventaplan.Width And cymin > 0 And cymin < Form1.ventaplan.Height Then
                         Dim fvertex As Single
                         fvertex = -(angulogiroRad * 180 / PI)
@@ -720,10 +728,12 @@ Partial Module Modul_graficos
                             angulo -= 360
                         End If
 
-                        nuevoDrawRotatedText(g, "Arial", 8, brocha, ftexto, cxmin, cymin, angulogir)
+                        nuevoDrawRotatedText(g, "Arial", 8, brocha, ftexto, cxmin, cymin, angulo)
                     End If
 
                 End If
+
+                brocha.Dispose()
 
                 ' While accion is 1009, any mouse movement since coorXant/coorYant stops drawing
                 ' at once and leaves dibujocompletado False. The check runs after every entity.
