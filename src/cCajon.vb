@@ -353,6 +353,8 @@ Public Class cCajon
     Public Sub Calcular_Cajon(ByRef oEquip As cEquipo, ByRef oEquip2 As cEquipo, ByRef oEquip3 As cEquipo, ByRef oProyec As cProyecto)
 
         Dim i As Integer
+        Dim x_proyecGPS As Double
+        Dim y_proyecGPS As Double
 
         ' If any receiver has Estado 0 the calculation stops with Valido False, and every point
         ' keeps the UTM, PK and offset of the last complete run.
@@ -471,7 +473,7 @@ Public Class cCajon
             ' ___________________________________________________________
             ' GPS 1
             ' ___________________________________________________________
-            Call rut_calcula_DistPK(alisteje, coorX_GPS1, coorY_GPS1, oProyec.GPS1_distancia, oProyec.GPS1_pk, ListaPuntos(i).X_proyec, ListaPuntos(i).Y_proyec, proyectadoSiNo)
+            Call rut_calcula_DistPK(alisteje, coorX_GPS1, coorY_GPS1, oProyec.GPS1_distancia, oProyec.GPS1_pk, x_proyecGPS, y_proyecGPS, proyectadoSiNo)
 
             ' Antenna offsets get +retranqueo whatever the PK direction. The results are stored in
             ' the project object, not in this class.
@@ -482,7 +484,7 @@ Public Class cCajon
             ' ___________________________________________________________
             ' GPS 2
             ' ___________________________________________________________
-            Call rut_calcula_DistPK(alisteje, coorX_GPS2, coorY_GPS2, oProyec.GPS2_distancia, oProyec.GPS2_pk, ListaPuntos(i).X_proyec, ListaPuntos(i).Y_proyec, proyectadoSiNo)
+            Call rut_calcula_DistPK(alisteje, coorX_GPS2, coorY_GPS2, oProyec.GPS2_distancia, oProyec.GPS2_pk, x_proyecGPS, y_proyecGPS, proyectadoSiNo)
 
             oProyec.GPS2_distancia = oProyec.GPS2_distancia + oProyec.cajon_retranqueo
             oProyecto.GPS2_proyectado = proyectadoSiNo
@@ -491,7 +493,7 @@ Public Class cCajon
             ' ___________________________________________________________
             ' GPS 3
             ' ___________________________________________________________
-            Call rut_calcula_DistPK(alisteje, coorX_GPS3, coorY_GPS3, oProyec.GPS3_distancia, oProyec.GPS3_pk, ListaPuntos(i).X_proyec, ListaPuntos(i).Y_proyec, proyectadoSiNo)
+            Call rut_calcula_DistPK(alisteje, coorX_GPS3, coorY_GPS3, oProyec.GPS3_distancia, oProyec.GPS3_pk, x_proyecGPS, y_proyecGPS, proyectadoSiNo)
 
             oProyec.GPS3_distancia = oProyec.GPS3_distancia + oProyec.cajon_retranqueo
             oProyecto.GPS3_proyectado = proyectadoSiNo
