@@ -30,8 +30,8 @@ Public Class cLog
     End Sub
 
     Sub SaveLog()
-        ' A failing open or write does not stop the method. The loop and FileClose still run, and
-        ' entries leave the queue whether or not their write succeeded.
+        ' A failing open leaves the method with every entry still queued. A failing write ends the
+        ' loop, and that entry and the ones after it stay queued for the next call.
         On Error Resume Next
         Dim buscar As Integer
         Dim cantidad As Integer
@@ -41,6 +41,7 @@ Public Class cLog
         Err.Clear()
         buscar = FreeFile()
         FileOpen(buscar, Filename, OpenMode.Append)
+        If Err.Number <> 0 Then Exit Sub
         cantidad = Llista.Count
         ' With an empty queue the file is still opened in Append mode, which creates it if
         ' missing, and then closed.
@@ -58,6 +59,7 @@ Public Class cLog
             Else
                 Print(buscar, Llista.Item(1).Tipus() & "," & Llista.Item(1).Cadena + vbNewLine)
             End If
+            If Err.Number <> 0 Then Exit For
             Llista.Remove(1)
         Next
         FileClose(buscar)
