@@ -128,7 +128,9 @@ Public Class cMoviles
         Try
             imag = New Bitmap(Form1.ventaplan.Width, Form1.ventaplan.Height)
             g = Graphics.FromImage(imag)
+            Dim anterior As Image = Form1.ventaplan.Image
             Form1.ventaplan.Image = imag
+            If anterior IsNot Nothing AndAlso anterior IsNot Bmp_copia Then anterior.Dispose()
 
             ' imag now points at the saved background, Bmp_copia, but the picture box keeps the
             ' new bitmap assigned just above. The background is drawn first so every overlay lands
@@ -285,6 +287,9 @@ Public Class cMoviles
             dibufin = True
         Catch ex As Exception
             dibufin = True
+        Finally
+            If g IsNot Nothing Then g.Dispose()
+            Brocha.Dispose()
         End Try
     End Sub
 
