@@ -137,8 +137,8 @@ Public Class cProyecto
         ruta_cajonfondeado = mINI.IniGet(iniFile, "Ficheros", "ruta_cajonfondeado", "")
 
 
-        ultimoFich_fondosDXF1 = mINI.IniGet(iniFile, "Ficheros", " ultimoFich_fondosDXF1", "")
-        ultimoFich_fondosDXF2 = mINI.IniGet(iniFile, "Ficheros", " ultimoFich_fondosDXF2", "")
+        ultimoFich_fondosDXF1 = mINI.IniGet(iniFile, "Ficheros", "ultimoFich_fondosDXF1", "")
+        ultimoFich_fondosDXF2 = mINI.IniGet(iniFile, "Ficheros", "ultimoFich_fondosDXF2", "")
         ultimoFich_eje = mINI.IniGet(iniFile, "Ficheros", "ultimoFich_eje", "")
         ultimoFich_cajonfondeado = mINI.IniGet(iniFile, "Ficheros", "ultimoFich_cajonfondeado", "")
 
@@ -168,20 +168,20 @@ Public Class cProyecto
         grid_lineasintervalo = mINI.IniGet(iniFile, "Graficos", "grid_lineasintervalo", "50")
 
         fondo1_mostrar = mINI.IniGet(iniFile, "Graficos", "fondo1_mostrar", "true")
-        fondo_visibilidad1 = mINI.IniGet(iniFile, "Graficos", "fondo_visibilidad1 ", "100")
+        fondo_visibilidad1 = mINI.IniGet(iniFile, "Graficos", "fondo_visibilidad1", "100")
         fondo_vertexto1 = mINI.IniGet(iniFile, "Graficos", "fondo_vertexto1", "false")
         fondo_modocolor1 = mINI.IniGet(iniFile, "Graficos", "fondo_modocolor1", "true")
         color_trazofijo1 = Val(mINI.IniGet(iniFile, "Graficos", "color_trazofijo1", "-32768"))
 
         fondo2_mostrar = mINI.IniGet(iniFile, "Graficos", "fondo2_mostrar", "false")
-        fondo_visibilidad2 = mINI.IniGet(iniFile, "Graficos", "fondo_visibilidad2 ", "100")
+        fondo_visibilidad2 = mINI.IniGet(iniFile, "Graficos", "fondo_visibilidad2", "100")
         fondo_vertexto2 = mINI.IniGet(iniFile, "Graficos", "fondo_vertexto2", "false")
         fondo_modocolor2 = mINI.IniGet(iniFile, "Graficos", "fondo_modocolor2", "true")
         color_trazofijo2 = Val(mINI.IniGet(iniFile, "Graficos", "color_trazofijo2", "-8323073"))
 
 
         ruta_ficherosLOG = mINI.IniGet(iniFile, "Ficheros", "ruta_ficherosLOG", "")
-        ultimoFich_LOG = mINI.IniGet(iniFile, "Ficheros", " ultimoFich_LOG", "")
+        ultimoFich_LOG = mINI.IniGet(iniFile, "Ficheros", "ultimoFich_LOG", "")
 
         ' Only the simulation file path is read here. Simulacion_Activada is not read from the
         ' INI, so it starts as set in New.
@@ -291,7 +291,7 @@ Public Class cProyecto
         mINI.IniWrite(iniFile, "Geodesia", "geo_Datum", geo_Datum)
         mINI.IniWrite(iniFile, "Geodesia", "geo_Geoide", geo_Geoide)
         mINI.IniWrite(iniFile, "Geodesia", "geo_checkConstante", geo_checkConstante)
-        mINI.IniWrite(iniFile, "Geodesia", "geo_Constante", geo_Constante)
+        mINI.IniWrite(iniFile, "Geodesia", "geo_Constante", Str(geo_Constante))
         mINI.IniWrite(iniFile, "Geodesia", "geo_txtPais", geo_txtPais)
         mINI.IniWrite(iniFile, "Geodesia", "geo_txtProyeccion", geo_txtProyeccion)
         mINI.IniWrite(iniFile, "Geodesia", "geo_txtDatum", geo_txtDatum)
@@ -307,6 +307,7 @@ Public Class cProyecto
 
         mINI.IniWrite(iniFile, "Graficos", "orientacion_opcion", orientacion_opcion)
         mINI.IniWrite(iniFile, "Graficos", "orientacion_valorfijo", Str(orientacion_valorfijo))
+        mINI.IniWrite(iniFile, "Graficos", "orientacion_margen", Str(orientacion_margen))
         mINI.IniWrite(iniFile, "Graficos", "color_fondo", color_fondo)
         mINI.IniWrite(iniFile, "Graficos", "color_rejilla", color_rejilla)
         mINI.IniWrite(iniFile, "Graficos", "color_GPS1", color_GPS1)
@@ -779,6 +780,7 @@ Public Class cProyecto
         Next iii
 
 
+        Pais1 = Trim(mat_listaPaises(geo_Pais))
         Call busca_LongitudCentral(Pais1, Proyeccion1, Datum1, Valor)
         ' Zone from the central longitude in degrees, using six-degree bands that start at -180.
         ' For example, -3 gives Fix(177 / 6) + 1 = 29 + 1 = 30, and 3 gives Fix(183 / 6) + 1 = 30
