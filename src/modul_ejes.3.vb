@@ -39,6 +39,7 @@ Partial Module Modul_ejes
         longitud_fic = Len(elementoint)
         salida = FreeFile()
         FileOpen(salida, rutbase & "\intermedio.eje", OpenMode.Random, OpenAccess.ReadWrite, , longitud_fic)
+        Try
 
         'Valor para resaltar que este eje no tiene tablero parametrico
         elementoint.ppk = 9
@@ -66,6 +67,10 @@ Partial Module Modul_ejes
 
             Else
                 longitud = Len(linea)
+                If longitud = 0 Then Continue Do
+                For i = 1 To 20
+                    palabra(i) = ""
+                Next
                 i = 1
                 punto_coma = 0
                 palabra_aux = ""
@@ -201,9 +206,11 @@ sali:
             Next
         End If
 
-        'CERRAR LOS FICHEROS
-        FileClose(numpar)
-        FileClose(salida)
+        Finally
+            'CERRAR LOS FICHEROS
+            FileClose(numpar)
+            FileClose(salida)
+        End Try
 
     End Sub
 
@@ -252,6 +259,7 @@ sali:
         longitud_fic = Len(elementoint)
         salida = FreeFile()
         FileOpen(salida, rutbase & "\intermedio.eje", OpenMode.Random, OpenAccess.ReadWrite, , longitud_fic)
+        Try
 
         'Valor para resaltar que este eje no tiene tablero parametrico
         elementoint.ppk = 9
@@ -572,9 +580,11 @@ sali:
             Next
         End If
 
-        'CERRAR LOS FICHEROS
-        FileClose(numpar)
-        FileClose(salida)
+        Finally
+            'CERRAR LOS FICHEROS
+            FileClose(numpar)
+            FileClose(salida)
+        End Try
 
     End Sub
 End Module
