@@ -160,12 +160,12 @@ Partial Public Class FormEditCalGeo
                 '
                 If Trim(textDatum.Text) <> Trim(INIdatum) Or textzona_datum <> Trim(INIzona) Then
                     '
-                    If recdatum = 6 Then TipoUso = "creandopais"
-                    If recdatum = 7 Then TipoUso = ""
+                    If recdatum = vbYes Then TipoUso = "creandopais"
+                    If recdatum = vbNo Then TipoUso = ""
                     If recdatum = 8 Then Exit Sub
                 Else
                     '
-                    If recdatum = 6 Then
+                    If recdatum = vbYes Then
                         '
                         rut_compruebaDiferencias(resp_dife_datum, resp_dife_zona, resp_dife)
                         '
@@ -246,7 +246,7 @@ Partial Public Class FormEditCalGeo
                         TipoUso = "creandopais_modifi"
                     End If
                     '
-                    If recdatum = 7 Then TipoUso = ""
+                    If recdatum = vbNo Then TipoUso = ""
                     If recdatum = 8 Then Exit Sub
                     '
                 End If

@@ -108,10 +108,10 @@ Public Class cLog
 
                     ' elimina fichero
                     mensaje(frase3, "ASC", frase0, resp)   '¿existe ... borrar? 
-                    ' With 7 the old file is deleted so the log starts fresh, and with 8 the
+                    ' With vbNo the old file is deleted so the log starts fresh, and with 8 the
                     ' method returns before recording starts. Any other answer keeps the file, and
                     ' the header is appended after its contents.
-                    If resp = 7 Then
+                    If resp = vbNo Then
                         My.Computer.FileSystem.DeleteFile(Form1.dialogoguardaLog.FileName)
                     End If
                     If resp = 8 Then
