@@ -394,7 +394,7 @@ Public Class Form_verticesXYZ
                 rutpunto(ssdistancia)
                 rutpunto(ssPK)
 
-                ssGPS = Format(Val(ssvertice), "0")             'nota 0278
+                ssGPS = Format(Val(ssvertice), "0")
                 ssX = Format(Val(ssX), "0.000")
                 ssY = Format(Val(ssY), "0.000")
                 ssZ = Format(Val(ssZ), "0.000")
@@ -889,7 +889,7 @@ Public Class Form_verticesXYZ
                 rutpunto(ssdistancia)
                 rutpunto(ssPK)
 
-                ssGPS = Format(Val(ssvertice), "0")             'nota 0278
+                ssGPS = Format(Val(ssvertice), "0")
                 ssX = Format(Val(ssX), "0.000")
                 ssY = Format(Val(ssY), "0.000")
                 ssZ = Format(Val(ssZ), "0.000")
@@ -1283,7 +1283,7 @@ Public Class Form_verticesXYZ
         ' tablaV, so indexes 0 to 7 below refer to the table's columns, and the table must have at
         ' least eight. The designer's widths, alignment and sort settings go with the removed
         ' columns and are set again here.
-        gridVertices.ColumnCount = 0                                'nota 0290
+        gridVertices.ColumnCount = 0
         gridVertices.SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
 
         gridVertices.DataSource = tablaV
@@ -1334,7 +1334,7 @@ Public Class Form_verticesXYZ
 
         ' This is the same column reset as for gridVertices, and tablaG must supply at least six
         ' columns.
-        gridGPS.ColumnCount = 0                                'nota 0290
+        gridGPS.ColumnCount = 0
         gridGPS.SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
 
         gridGPS.DataSource = tablaG
@@ -1346,7 +1346,7 @@ Public Class Form_verticesXYZ
         gridGPS.Columns(4).Width = 70
         gridGPS.Columns(5).Width = 70
 
-        gridGPS.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft            'nota0390
+        gridGPS.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         gridGPS.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         gridGPS.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         gridGPS.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -1366,7 +1366,7 @@ Public Class Form_verticesXYZ
     Private Sub inicializa_gridPcontrol()
 
         ' This is the same column reset, and tablaC must supply at least six columns.
-        gridPC.ColumnCount = 0                                  'nota 0290
+        gridPC.ColumnCount = 0
         gridPC.SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
 
         gridPC.DataSource = tablaC
@@ -1378,7 +1378,7 @@ Public Class Form_verticesXYZ
         gridPC.Columns(4).Width = 70
         gridPC.Columns(5).Width = 70
 
-        gridPC.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft              'nota 0339
+        gridPC.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         gridPC.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         gridPC.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         gridPC.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
