@@ -68,7 +68,7 @@ Public Class IniTests
     Sub Las_etiquetas_dicen_lo_que_el_diseñador_pone_en_su_control()
         Principal()
         Dim fuentes As String = Path.GetFullPath(Path.Combine(Carpeta, "..", "..", "..", "..", "src"))
-        ' texto del diseñador de cada control, por formulario (el de Form1 está en Form1.4.vb)
+        ' texto del diseñador de cada control, por formulario (el de Form1 está en Form1.InitializeComponentPart2.vb)
         Dim diseño As New Dictionary(Of String, String)
         For Each fichero As String In Directory.GetFiles(fuentes, "*.vb")
             Dim forma As String = Path.GetFileName(fichero).Split("."c)(0)

@@ -11,7 +11,7 @@ Public Class ReceptoresTests
         Frase("GPGST,120000.00,0.01,0.02,0.01,45.0,0.030,0.040,0.050"),
         Frase("GPHDT,123.4,T")}
 
-    ' un receptor como lo prepara Form1.7 al conectar
+    ' un receptor como lo prepara Form1.MenusYHerramientas al conectar
     Private Function Equipo(tipo As Integer, puerto As String) As cEquipo
         Dim eq As New cEquipo
         eq.nombreSensor = "GPS1"
