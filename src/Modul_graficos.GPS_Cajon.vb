@@ -386,7 +386,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         If 0 <= Math.Round(xcorte, 2) + tolerancia And Math.Round(xcorte, 2) - tolerancia <= 0 And _
             0 <= Math.Round(ycorte, 2) + tolerancia And Math.Round(ycorte, 2) <= Form1.ventaplan.Height Then
 
-            rut_anadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
+            rut_añadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
 
         End If
 
@@ -398,7 +398,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         If 0 <= Math.Round(xcorte, 2) + tolerancia And Math.Round(xcorte, 2) <= Form1.ventaplan.Width And _
             Form1.ventaplan.Height <= Math.Round(ycorte, 2) And Math.Round(ycorte, 2) <= Form1.ventaplan.Height Then
 
-            rut_anadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
+            rut_añadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
 
         End If
 
@@ -410,7 +410,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         If Form1.ventaplan.Width <= Math.Round(xcorte, 2) And Math.Round(xcorte, 2) <= Form1.ventaplan.Width And _
             0 <= Math.Round(ycorte, 2) And Math.Round(ycorte, 2) <= Form1.ventaplan.Height Then
 
-            rut_anadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
+            rut_añadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
 
         End If
 
@@ -423,7 +423,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
         If 0 <= Math.Round(xcorte, 2) + tolerancia And Math.Round(xcorte, 2) <= Form1.ventaplan.Width And _
             0 <= Math.Round(ycorte, 2) + tolerancia And Math.Round(ycorte, 2) - tolerancia <= 0 Then
 
-            rut_anadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
+            rut_añadirCorte(matrizcortes, intptosenmarco, xcorte, ycorte, tolerancia)
 
         End If
 
@@ -437,7 +437,7 @@ ByRef xcorte2 As Double, ByRef ycorte2 As Double)
 
 
     End Sub
-    Private Sub rut_anadirCorte(ByVal matrizcortes(,) As Double, ByRef intptosenmarco As Integer, _
+    Private Sub rut_añadirCorte(ByVal matrizcortes(,) As Double, ByRef intptosenmarco As Integer, _
         ByVal xcorte As Double, ByVal ycorte As Double, ByVal tolerancia As Double)
 
         If intptosenmarco >= 2 Then Exit Sub
