@@ -1161,10 +1161,7 @@ Public Class Form_configCajon
 
         ' Until Load has filled every field this returns at once. Otherwise the TextChanged and
         ' SelectedIndexChanged events raised while loading would draw from half-filled fields.
-        If Me.dibujoCajonEnabled = False Then
-            brush_letras.Dispose()
-            Exit Sub
-        End If
+        If Me.dibujoCajonEnabled = False Then Exit Sub
 
         ' Every redraw makes a new bitmap sized from the current PictureCajon and shows it as the
         ' picture's image; all drawing goes through g_cajon.
