@@ -2160,23 +2160,23 @@ km1:
 
         'Calculo longitud y latitud geodesicas en grados, minutos y segundos (convencionales sexagesimales)
         'a partir de longitud y latitud geodesicas en grados decimales
+        ' The whole degrees are read from all of the text, sign included, and the fraction times
+        ' 60 gives minutes, with no seconds left over.
         entero1 = longitud
         entero = Math.Truncate(entero1)
-        ' Str puts a leading space before non-negative numbers, so character 1 of this text is
-        ' that space.
         longitud_strng = Str(entero)
         segundos = entero1 - entero
-        longgrad = Val(Mid(longitud_strng, 1, 2))
-        longmin = Val(Mid(longitud_strng, 3, 2))
-        longseg1 = segundos * 60
+        longgrad = Val(longitud_strng)
+        longmin = segundos * 60
+        longseg1 = 0
 
         entero1 = latitud
         entero = Math.Truncate(entero1)
         longitud_strng = Str(entero)
         segundos = entero1 - entero
-        latgrad = Val(Mid(longitud_strng, 1, 3))
-        latmin = Val(Mid(longitud_strng, 4, 2))
-        latsegund = segundos * 60
+        latgrad = Val(longitud_strng)
+        latmin = segundos * 60
+        latsegund = 0
 
         Dim WWgrados, WWminutos, WWsegundos, Zortoel, Odulaci, NNliasi As Double
 

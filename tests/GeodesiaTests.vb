@@ -39,6 +39,11 @@ Public Class GeodesiaTests
         Dim p() As Double = Proyectar("00341.2500", "4025.5000")
         Assert.Equal(441680.42, p(0), 2)
         Assert.Equal(4475156.69, p(1), 2)
+        ' la misma proyección desde grados decimales, con dos cifras de grados (huso 33)
+        Dim x, y As Double
+        calcular_ProyectadasUTM(12.6875, 41.425, x, y)
+        Assert.Equal(306763.2, x, 2)
+        Assert.Equal(4588518.71, y, 2)
     End Sub
 
     <Fact>
