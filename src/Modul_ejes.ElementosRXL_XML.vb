@@ -287,9 +287,10 @@ sigue24:
             azimutsalidastr = azimutsalidastr & Mid(lineatxt, posicion, 1)
             posicion = posicion + 1
         Loop
-        ' A decreasing direction, compared with Val on the leading number, negates both radii. For
-        ' example, start "98.7" and end "95.2" turn "9800" into "-9800".
-        If Val(azimutsalidastr) < Val(azimutstr) Then
+        ' A decreasing direction negates both radii. The sine of the change (radians) keeps a turn
+        ' through zero right: start "6.25" and end "0.05" increase. Start "0.5" and end "0.4" turn
+        ' "9800" into "-9800".
+        If Math.Sin(Val(azimutsalidastr) - Val(azimutstr)) < 0 Then
             radistr = Trim("-" & radistr)
             radioiniciostr = Trim("-" & radioiniciostr)
         End If

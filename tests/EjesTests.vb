@@ -190,9 +190,27 @@ Public Class EjesTests
             Assert.Equal(1075.20686, x, 3)
             Assert.Equal(2099.84181, y, 3)
             Assert.Equal(42.95599, az, 3)
+            ' INROADS: una clotoide a la derecha cuya dirección pasa por cero (6.25 a 0.05 rad)
+            Dim xml As String = Path.ChangeExtension(fichero, ".xml")
+            File.WriteAllLines(xml, {"<?xml version=""1.0""?>", "<InRoads>", "  <GeometryProject>", "    <HorizontalAlignment name=""Eje"">",
+                "      <HorizontalElements>",
+                "        <HorizontalLine length=""100"" direction=""6.25"">",
+                "          <Start style=""a"" northing=""2000"" easting=""1000"">", "            <station internalStation=""0"" />", "          </Start>",
+                "          <End style=""a"" northing=""2099.945"" easting=""996.682"">", "            <station internalStation=""100"" />", "          </End>",
+                "        </HorizontalLine>",
+                "        <HorizontalSpiral startRadius=""0"" endRadius=""300"" length=""50"" aConstant=""122.474"" tangentialDirectionStart=""6.25"" tangentialDirectionEnd=""0.050148"">",
+                "          <Start style=""a"" northing=""2099.945"" easting=""996.682"">", "            <station internalStation=""100"" />", "          </Start>",
+                "          <End style=""a"" northing=""2149.929"" easting=""996.412"">", "            <station internalStation=""150"" />", "          </End>",
+                "        </HorizontalSpiral>",
+                "      </HorizontalElements>",
+                "    </HorizontalAlignment>", "  </GeometryProject>", "</InRoads>"})
+            alisteje.Clear()
+            cargar_eje(xml, "INROADS", alisteje)
+            Dim espiral As regismatplanta_proyec = alisteje.Cast(Of regismatplanta_proyec)().First(Function(r) r.protipo = 3)
+            Assert.Equal(300, espiral.proradio, 3)
         Finally
             alisteje.Clear()
-            File.Delete(fichero)
+            File.Delete(fichero) : File.Delete(Path.ChangeExtension(fichero, ".xml"))
         End Try
     End Sub
 
