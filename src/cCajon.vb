@@ -450,10 +450,10 @@ Public Class cCajon
 
             If oProyecto.referen_SentidoPK = 0 Then
 
-                ' The centre is moved by half the width. Retranqueo is added in sentido 0 and
-                ' subtracted otherwise, whereas the vertices add it in both cases. Example: raw
-                ' 8.0, Ancho 6, retranqueo 0.5 gives 8.0 − 3 + 0.5 = 5.5 in sentido 0, and 8.0 + 3
-                ' − 0.5 = 10.5 otherwise.
+                ' The centre is moved by half the width and then gets +retranqueo, as the vertices
+                ' do and as the theoretical caisson (mat_Vteo) lies. Example: raw 8.0, Ancho 6,
+                ' retranqueo 0.5 gives 8.0 − 3 + 0.5 = 5.5 in sentido 0, and 8.0 + 3 + 0.5 = 11.5
+                ' otherwise.
                 ListaPuntos(9).disteje = ListaPuntos(9).disteje - (oCajon.Ancho / 2)
                 ListaPuntos(9).disteje = ListaPuntos(9).disteje + oProyec.cajon_retranqueo
                 ListaPuntos(9).proyectado = proyectadoSiNo
@@ -461,7 +461,7 @@ Public Class cCajon
             Else
 
                 ListaPuntos(9).disteje = ListaPuntos(9).disteje + (oCajon.Ancho / 2)
-                ListaPuntos(9).disteje = ListaPuntos(9).disteje - oProyec.cajon_retranqueo
+                ListaPuntos(9).disteje = ListaPuntos(9).disteje + oProyec.cajon_retranqueo
                 ListaPuntos(9).proyectado = proyectadoSiNo
 
             End If
@@ -537,14 +537,14 @@ Public Class cCajon
 
                     If oProyecto.referen_SentidoPK = 0 Then
 
-                        ' Control points get only the retranqueo shift, added in sentido 0 and
-                        ' subtracted otherwise, with no width correction.
+                        ' Control points get only the retranqueo shift, added in both directions as
+                        ' for the vertices, with no width correction.
                         ListaPuntosControl(i).disteje = ListaPuntosControl(i).disteje + oProyec.cajon_retranqueo
                         ListaPuntosControl(i).proyectado = proyectadoSiNo
 
                     Else
 
-                        ListaPuntosControl(i).disteje = ListaPuntosControl(i).disteje - oProyec.cajon_retranqueo
+                        ListaPuntosControl(i).disteje = ListaPuntosControl(i).disteje + oProyec.cajon_retranqueo
                         ListaPuntosControl(i).proyectado = proyectadoSiNo
 
                     End If

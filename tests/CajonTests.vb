@@ -39,6 +39,38 @@ Public Class CajonTests
     End Sub
 
     <Fact>
+    Sub Sentido_contrario_con_retranqueo_da_la_misma_distancia_en_todo_el_cajon()
+        Principal()
+        Dim previo As cCajon = oCajon
+        Dim sentido As Integer = oProyecto.referen_SentidoPK, retranqueo As Double = oProyecto.cajon_retranqueo
+        Dim puntos As String = Path.Combine(Path.GetTempPath(), "pc" & Guid.NewGuid.ToString("N") & ".ini")
+        Dim eje As String = Path.Combine(Path.GetTempPath(), "eje" & Guid.NewGuid.ToString("N") & ".eje")
+        File.WriteAllLines(puntos, {"[General]", "total=1", "[PC_1]", "ver=true", "nombre=P1"})
+        File.WriteAllLines(eje, {"0.000 439900.000 4475000.000 100 0 0", "200.000 440100.000 4475000.000 100 0 0"})
+        Try
+            ' el cajón del programa, paralelo a un eje hacia el este, a su izquierda como en sentido contrario
+            oCajon = CajonDeSerie({1, 1, 0, 1, 19, 0, 9, 10, 0})
+            oCajon.ConfigurarPuntosControl(puntos)
+            oCajon.CalcularMatInicio()
+            oCajon.CalculaBloque3D_Inicio()
+            oCajon.CalculaPuntosControl3D_Inicio()
+            cargar_eje(eje, "MDT", alisteje)
+            oProyecto.referen_SentidoPK = 1 : oProyecto.cajon_retranqueo = 0.5
+            oCajon.Calcular_Cajon(Receptor(439999, 4475001, 5), Receptor(439981, 4475001, 5), Receptor(439990, 4475009, 5), oProyecto)
+            ' un cajón rígido desplazado 0.5: vértices, centro y punto de control dan lo mismo
+            For Each i As Integer In {1, 4, 9}
+                Assert.Equal(0.5, oCajon.ListaPuntos(i).disteje, 3)
+            Next
+            Assert.Equal(0.5, oCajon.ListaPuntosControl(1).disteje, 3)
+        Finally
+            oCajon = previo
+            oProyecto.referen_SentidoPK = sentido : oProyecto.cajon_retranqueo = retranqueo
+            alisteje.Clear()
+            File.Delete(puntos) : File.Delete(eje)
+        End Try
+    End Sub
+
+    <Fact>
     Sub Dos_antenas_en_el_mismo_punto_no_dan_sistema()
         Principal()
         Dim c As cCajon = CajonDeSerie({1, 1, 0, 1, 1, 0, 9, 10, 0})
