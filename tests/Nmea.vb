@@ -62,6 +62,9 @@ Module Nmea
         oSimula = New cSimula
         oSimula.Importar(log)
         SimulacionContador = 1
+        ' Timer1_Tick llama a DoEvents, donde el reloj real podría saltar de nuevo: solo cuentan
+        ' los ticks que la prueba llama
+        oProyecto.Timer_Tick = 3600000
         Return log
     End Function
 
@@ -69,6 +72,7 @@ Module Nmea
     Public Sub TerminarReproduccion(f As Form1, log As String)
         If f.Timer1.Enabled Then f.Toolconectar.PerformClick()
         oProyecto.Simulacion_Activada = False
+        oProyecto.Timer_Tick = 500
         File.Delete(log)
     End Sub
 
